@@ -1,0 +1,631 @@
+Imports System
+Imports System.Threading
+Imports System.IO
+Imports System.IO.Ports
+Imports System.Text
+Imports Microsoft.Win32
+
+
+Partial Public Class dMESH
+    Inherits System.Windows.Forms.Form
+
+    Dim NoWait As Boolean
+    Private TestMode As Boolean
+    Private SPchanged As Boolean
+    Private FirstOK As Boolean
+    Public ModeShouldBe As Double
+    Public OnReboot As Boolean
+    Public DLdata As Boolean
+    Public RadiosAwake As Boolean
+    Public objTcp2 As AxNetwork.Tcp
+
+    Dim ComPort As Integer      ' stores current serial port in use
+    Dim BaudRate As Integer     ' user's baud rate chosen in options form
+    Dim OnLineFlag As Boolean   ' flag to enable or disable communication
+    Dim strIncoming As String   ' incoming data is stored here
+    Dim strFinishedLine As String
+
+    Friend WithEvents txtIncoming As System.Windows.Forms.TextBox
+    Friend WithEvents lbldLOGIP As System.Windows.Forms.Label
+    Friend WithEvents lblPortNo As System.Windows.Forms.Label
+    Friend WithEvents btnConnect As System.Windows.Forms.Button
+    Friend WithEvents txtdLOGIP As System.Windows.Forms.TextBox
+    Friend WithEvents TimerTCP2 As System.Windows.Forms.Timer
+    Friend WithEvents cmdNIbroadcast As System.Windows.Forms.Button
+    Friend WithEvents txtLog As System.Windows.Forms.RichTextBox
+    Friend WithEvents chkSavelog As System.Windows.Forms.CheckBox
+    Friend WithEvents OpenFileDialog3 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents txtgport As System.Windows.Forms.TextBox
+    Friend WithEvents lblgateway As System.Windows.Forms.Label
+    Friend WithEvents txtPortNo As System.Windows.Forms.TextBox
+    Friend WithEvents btnDisconnect As System.Windows.Forms.Button
+    Friend WithEvents chkShowLogfile As System.Windows.Forms.CheckBox
+    Friend WithEvents cboCOMs As System.Windows.Forms.ComboBox
+    Friend WithEvents btnRefresh As System.Windows.Forms.Button
+    Friend WithEvents lblselcom As System.Windows.Forms.Label
+    Friend WithEvents chkDisableWR As System.Windows.Forms.CheckBox
+    Private WithEvents serialPort As SerialPort
+
+#Region "TCP Functions"
+
+#End Region
+
+    Private Sub DeleteSensorFileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        MsgBox("i would have deleted this file on click here")
+    End Sub
+
+
+#Region "TCP Buttons"
+    Private Sub TimerTCP1_Tick(sender As System.Object, e As System.EventArgs) Handles TimerTCP1.Tick
+        Dim strRec As String 'Received data
+        Dim h As String
+        Dim packetlen As Single
+        Dim l As Integer
+        Dim u As String
+        Dim p As String
+        Dim dataout As String
+        Dim bytes() As Byte
+        Dim i As Long
+        'check if there is data to be received
+        If objTcp.HasData Then
+            strRec = objTcp.ReceiveBytes 'retrieve any data that has been buffered
+            If strRec = "" Then Exit Sub
+
+            bytes = System.Text.Encoding.GetEncoding(28591).GetBytes(strRec)
+
+            For i = 0 To UBound(bytes)
+                h = Hex(bytes(i))
+                h = h.PadLeft(2, "0")
+
+                'add hex data to strIncoming
+                strIncoming = strIncoming & h
+
+                'packet found when strIncoming = xx7Eyyyy... etc.
+
+                'get the pointer of the header (7E) in strIncoming
+                l = InStr(strIncoming, "7E")
+
+                'make sure there are enough bytes to read the packet length from strIncoming
+                If l > 0 AndAlso Len(strIncoming) - l > 4 Then
+                    'get 2 byte packet length (next 4 hex characters after the header "7E")
+                    u = Convert.ToInt32(Mid(strIncoming, l + 2, 2), 16)
+                    p = Convert.ToInt32(Mid(strIncoming, l + 4, 2), 16)
+                    packetlen = ((u * 256) + p + 4) * 2 'number of hex characters (data + 4 framing bytes)
+
+                    'make sure the full packet is present in strIncoming
+                    If packetlen <= Len(strIncoming) - l + 2 Then
+                        dataout = ""
+                        dataout = Mid(strIncoming, l, packetlen) ' read the message from the header on
+                        ' packetlen should be the length of the complete packet
+                        datatimer.Enabled = False
+                        strIncoming = Mid(strIncoming, CInt(packetlen + l))
+                        ParseIncoming(dataout, CInt(packetlen)) 'send the ascii data message to ParseIncoming()
+                    End If
+                End If
+
+            Next
+
+        End If
+
+    End Sub
+
+
+    Private Sub TimerTCP2_Tick(sender As System.Object, e As System.EventArgs)
+        Dim strRec As String 'Received data
+
+        If objTcp2.HasData Then
+            strRec = objTcp2.ReceiveString
+            If chkSavelog.Checked Then
+                Dim file As System.IO.StreamWriter
+                file = New System.IO.StreamWriter(UserFilePath & "\dMESH_gateway_logfile.txt", True)
+                file.WriteLine(Now & " - " & strRec)
+                file.Close()
+            End If
+            If InStr(strRec, "GATEWAY_OK") Then
+                If FirstOK Then
+                    FirstOK = False
+                    cmdNIbroadcast.Enabled = True
+                    OnReboot = True
+                    CheckMeshMode()
+                End If
+                DisplayString2(vbCrLf & strRec & " " & TimeOfDay)
+            ElseIf InStr(strRec, "GATEWAY_BUSY") Then
+                DisplayString2(vbCrLf & strRec & " " & TimeOfDay)
+            Else
+                DisplayString2(vbCrLf & strRec)
+            End If
+        End If
+    End Sub
+
+
+    Private Sub cmdND_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If Not chkUseSerial.Checked Then
+            If Not objTcp.ConnectionState = 3 Then
+                Message.Text = "Error: No TCP Connection"
+                Exit Sub
+            End If
+        End If
+        If DLdata Then
+            lblMessage.Text = "Please wait for data to finish downloading..."
+            Exit Sub
+        End If
+        SendATcommand("ND")
+    End Sub
+
+    Private Sub cmdCheckSS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If chkUseSerial.Checked Then
+        Else
+            If Not objTcp.ConnectionState = 3 Then
+                Message.Text = "Error: No TCP Connection"
+                Exit Sub
+            End If
+        End If
+        useAscii = False
+        OnReboot = True
+        CheckMeshMode()
+    End Sub
+
+    Private Sub cmdRedeploy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If Not chkUseSerial.Checked Then
+            If Not objTcp.ConnectionState = 3 Then
+                Message.Text = "Error: No TCP Connection"
+                Exit Sub
+            End If
+        End If
+        objTcp2.SendString("REDEPLOY_NOW")
+    End Sub
+
+    Private Sub cmdSubmitSleep_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim Radio As Single, RadioSan As Single
+        Dim SPtime As Single, STtime As Single
+        Dim strSP As String, strST As String
+        If Not chkUseSerial.Checked Then
+            If Not objTcp.ConnectionState = 3 Then
+                Message.Text = "Error: No TCP Connection"
+                Exit Sub
+            End If
+        End If
+        If RadiosAwake Then
+        End If
+        dlgSleepPeriod.ShowDialog()
+
+        If dlgSleepPeriod.DialogResult = Windows.Forms.DialogResult.Cancel Then
+            Message.AppendText(vbCrLf & "d-MESH cycle change cancelled by user")
+            Exit Sub
+        End If
+
+        TestMode = False
+        Message.AppendText(vbCrLf & "SETTING NEW CYCLIC SLEEP TIME...")
+        Select Case dlgSleepPeriod.cboSleep.Text
+            Case "1 min"
+                Radio = 60
+            Case "90 sec"
+                Radio = 90
+            Case "2 min"
+                Radio = 120
+            Case "3 min"
+                Radio = 180
+            Case "4 min"
+                Radio = 240
+            Case "5 min"
+                Radio = 300
+            Case "10 min"
+                Radio = 600
+            Case "15 min"
+                Radio = 900
+            Case "20 min"
+                Radio = 1200
+            Case "30 min"
+                Radio = 1800
+            Case "1 hour"
+                Radio = 3600
+            Case "2 hour"
+                Radio = 7200
+            Case "4 hour"
+                Radio = 14400
+            Case Else
+                Message.AppendText(vbCrLf & "There was an error trying to change sleep period. Please try again")
+                Exit Sub
+        End Select
+        Select Case dlgSleepPeriod.cboWake.Text
+            Case "2 sec"
+                RadioSan = 2
+            Case "3 sec"
+                RadioSan = 3
+            Case "4 sec"
+                RadioSan = 4
+            Case "5 sec"
+                RadioSan = 5
+            Case "6 sec"
+                RadioSan = 6
+            Case "7 sec"
+                RadioSan = 7
+            Case "8 sec"
+                RadioSan = 8
+            Case "9 sec"
+                RadioSan = 9
+            Case "10 sec"
+                RadioSan = 10
+            Case "15 sec"
+                RadioSan = 15
+            Case "20 sec"
+                RadioSan = 20
+            Case "1 min"
+                RadioSan = 60
+            Case "2 min"
+                RadioSan = 120
+            Case "3 min"
+                RadioSan = 180
+            Case "4 min"
+                RadioSan = 240
+        End Select
+
+
+        SPtime = Radio - RadioSan
+        If SPtime <= 0 Then
+            MsgBox("Wake Time cannot be greater than Sleep time")
+            Exit Sub
+        End If
+        SPtime = SPtime * 100
+        strSP = Hex(SPtime)
+
+        STtime = RadioSan * 1000
+
+        strST = Hex(STtime)
+
+        SendValCoord("ST", strST)
+        SecTimer.Enabled = True
+        Do While SecTimer.Enabled
+            Application.DoEvents()
+        Loop
+        SPchanged = True
+        SendValCoord("SP", strSP)
+        If Not chkDisableWR.Checked Then
+            SecTimer.Enabled = True
+            Do While SecTimer.Enabled
+                Application.DoEvents()
+            Loop
+            SendATcommand("SM")
+            SecTimer.Enabled = True
+            Do While SecTimer.Enabled
+                Application.DoEvents()
+            Loop
+            If ModeShouldBe = 7 Then
+                Message.AppendText(vbCrLf & "Sending WR (Write All) command to Coordinator")
+                SendATcommand("WR")
+            Else
+                MsgBox("Coordinator must be in sleep support mode (07) in order to Write All settings" & vbCrLf &
+                       "Please sleep mesh and try again")
+                Exit Sub
+            End If
+        End If
+    End Sub
+
+    Private Sub cmdSaveAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        SendATcommand("WR")
+    End Sub
+
+
+    Private Sub BroadcastCommand(ByVal smode As String, ByVal mycommand As String)
+        Dim mystring, total, byte1, byte2, thebytes, csum, mymode As String
+        Dim bcastaddr As String = "000000000000FFFF"
+        Dim strlen, pointer As Integer
+        strlen = Len(smode)
+        If strlen Mod 2 = 0 Then
+            mymode = smode
+        Else
+            mymode = smode.PadLeft(strlen + 1, "0")
+            strlen = strlen + 1
+        End If
+        mystring = Chr(&H17) & Chr(&H1)
+        total = Val(23) + Val(1) 'initializes checksum sum
+        Dim i As Integer
+        For i = 1 To 16 Step 2
+            mystring = mystring & Chr(CInt("&H" & Mid(bcastaddr, i, 2)))
+            total = total + Val("&H" & Mid(bcastaddr, i, 2))
+        Next
+        mystring = mystring & Chr(255) & Chr(254)
+        total = total + Val(255) + Val(254)
+
+        mystring = mystring & Chr(&H2)
+        total = total + Val(2)
+        pointer = 15 + strlen / 2 'frame length: fixed part plus the mode bytes
+        byte1 = Hex(Asc(Mid(mycommand, 1, 1)))
+        byte2 = Hex(Asc(Mid(mycommand, 2, 1)))
+        mystring = mystring & Chr(CInt("&H" & byte1)) & Chr(CInt("&H" & byte2))
+        total = total + Val("&H" & byte1) + Val("&H" & byte2)
+        For i = 1 To strlen Step 2
+            thebytes = Mid(mymode, i, 2)
+            mystring = mystring & Chr(CInt("&H" & thebytes))
+            total = total + Val("&H" & thebytes)
+        Next
+        csum = Hex(Val(255) - Val(total))
+        csum = csum.PadLeft(2, "0")
+        csum = csum.Substring(csum.Length - 2)
+        total = Chr(&H7E) & Chr(&H0) & Chr(pointer) & mystring & Chr(CInt("&H" & csum))
+        If chkUseSerial.Checked Then
+            SendBuffer = total
+            SendFirst = 1
+            SendNext = Len(total)
+        Else
+            objTcp.SendBytes(total)
+        End If
+    End Sub
+
+    Private Sub btnBroadcastWR_Click(sender As System.Object, e As System.EventArgs)
+        BroadcastCommand("", "WR")
+    End Sub
+
+    Private Sub btnBroadcast_Click(sender As System.Object, e As System.EventArgs)
+        BroadcastCommand("", "%V")
+    End Sub
+
+    Private Sub cmdInitialize_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If Not chkUseSerial.Checked Then
+            If Not objTcp.ConnectionState = 3 Then
+                Message.Text = "Error: No TCP Connection"
+                Exit Sub
+            End If
+            Dim sendbuffer(19) As Byte
+            Dim m As Integer
+            sendbuffer(0) = &H7E
+            sendbuffer(1) = &H0
+            sendbuffer(2) = &H10
+            sendbuffer(3) = &H10
+            sendbuffer(4) = &H1
+            sendbuffer(5) = &H0
+            sendbuffer(6) = &H0
+            sendbuffer(7) = &H0
+            sendbuffer(8) = &H0
+            sendbuffer(9) = &H0
+            sendbuffer(10) = &H0
+            sendbuffer(11) = &HFF
+            sendbuffer(12) = &HFF
+            sendbuffer(13) = &HFF
+            sendbuffer(14) = &HFE
+            sendbuffer(15) = &H0
+            sendbuffer(16) = &H0
+            sendbuffer(17) = &H3A
+            sendbuffer(18) = &H5A
+            sendbuffer(19) = &H5F
+            For m = 0 To 19
+                objTcp.SendByte(sendbuffer(m))
+            Next
+        Else
+            Dim outstring As String
+            outstring = Chr(&H7E) & Chr(&H0) & Chr(&H10) & Chr(&H17) & Chr(&H1) & Chr(0) & Chr(0) & Chr(0) & Chr(0) &
+                Chr(0) & Chr(0) & Chr(0) & Chr(0) & Chr(0) & Chr(0) & Chr(255) & Chr(255) & Chr(255) & Chr(254) &
+                Chr(0) & Chr(0) & Chr(&H3A) & Chr(&H5A) & Chr(&H5F)
+            SendBuffer = outstring
+            SendFirst = 1
+            SendNext = Len(outstring)
+        End If
+    End Sub
+
+    Private Sub cmdViewLogfiles_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Try
+            System.Diagnostics.Process.Start(UserFilePath & "\tibbolog.txt")
+
+        Catch ex As Exception
+            DisplayString("" & vbCrLf & "Tibbo log file not found")
+
+        End Try
+    End Sub
+
+
+    Private Sub cmdXctu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+        Dim basePF As String = Environment.GetEnvironmentVariable("ProgramData")
+        Dim appPath = basePF & "\Microsoft\Windows\Start Menu\Programs\Digi\X-CTU.lnk"
+        Try
+            System.Diagnostics.Process.Start(appPath)
+        Catch ex As Exception
+            MsgBox("Could not find X-CTU software in the default location" & vbCrLf & _
+                   "Please install or manually browse to program")
+        End Try
+    End Sub
+
+    Private Sub cmdDevExplorer_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        If e.Button = Windows.Forms.MouseButtons.Right Then
+            If OpenFileDialog3.ShowDialog <> Windows.Forms.DialogResult.Cancel Then
+                My.Settings.devpath = OpenFileDialog3.FileName
+                My.Settings.Save()
+            End If
+            Exit Sub
+        End If
+
+        Dim appPath As String
+        If My.Settings.devpath = "default" Then
+            Dim basePF As String = Environment.GetEnvironmentVariable("ProgramFiles(x86)")
+            appPath = basePF & "\Tibbo\DeviceExplorer\tdevexplore.exe"
+            Try
+                System.Diagnostics.Process.Start(appPath)
+            Catch ex As Exception
+                MsgBox("Could not find Device Explorer software in:" & vbCrLf & _
+                       appPath & vbCrLf & _
+                       "Please install or manually browse to program" & vbCrLf & _
+                       ex.Message)
+            End Try
+        Else
+            appPath = My.Settings.devpath
+            Try
+                System.Diagnostics.Process.Start(appPath)
+            Catch ex As Exception
+                MsgBox("Could not find Device Explorer software in:" & vbCrLf & _
+                       appPath & vbCrLf & _
+                       "Please install or manually browse to program" & vbCrLf & _
+                       ex.Message)
+            End Try
+        End If
+
+
+    End Sub
+
+
+
+    Private Sub btnDisconnect_Click(sender As System.Object, e As System.EventArgs)
+        If objTcp.ConnectionState = 3 Then
+            objTcp.Sleep(100)
+            objTcp.Disconnect()
+        End If
+        If objTcp2.ConnectionState = 3 Then
+            objTcp2.Sleep(100)
+            objTcp2.Disconnect()
+        End If
+        txtIncoming.AppendText(vbCrLf & "TCP port closed at " & TimeOfDay & vbCrLf)
+    End Sub
+#End Region
+
+    Private Sub Label7_DoubleClick(sender As System.Object, e As System.EventArgs)
+    End Sub
+
+    Private Sub chkShowLogfile_CheckedChanged(sender As System.Object, e As System.EventArgs)
+        On Error Resume Next
+        If Me.chkShowLogfile.Checked Then
+            Dim lfpath As String
+            lfpath = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Velvovo\dMESH\dmesh_logfile.log"
+            If File.Exists(lfpath) Then
+                Me.txtLog.Text = File.ReadAllText(lfpath)
+                Me.txtLog.Visible = True
+            End If
+
+
+            Exit Sub
+        Else
+            Me.txtLog.Visible = False
+        End If
+    End Sub
+
+
+    Private Sub chkUseSerial_CheckedChanged(sender As System.Object, e As System.EventArgs)
+        Dim result As Integer
+        If chkUseSerial.Checked Then
+            ''''''''''''SERIAL''''''''''''''''''''
+            lblselcom.Visible = True
+            cboCOMs.Visible = True
+            btnRefresh.Visible = True
+            lbldLOGIP.Visible = False
+            txtdLOGIP.Visible = False
+            lblPortNo.Visible = False
+            txtPortNo.Visible = False
+            lblgateway.Visible = False
+            txtgport.Visible = False
+            btnConnect.Visible = False
+            btnDisconnect.Visible = False
+            TimerTCP1.Enabled = False
+            TimerTCP2.Enabled = False
+
+
+            Dim TestPort, NumberOfPorts As Integer
+            For TestPort = 0 To 255 'Find all valid ports on this computer
+                result = SioReset(TestPort, 512, 512) 'try to initialize each port
+                If result < 0 Then
+                Else 'port is available 
+                    NumberOfPorts = NumberOfPorts + 1
+                    cboCOMs.Items.Add(1 + TestPort)
+                    result = SioDone(TestPort)
+                End If
+            Next
+
+            DisplayLine(Str(NumberOfPorts) & " COM port(s) found")
+
+        Else
+            lblselcom.Visible = False
+            cboCOMs.Visible = False
+            btnRefresh.Visible = False
+            ''''''''''''''''''''''''''''''''''''''''''
+            lbldLOGIP.Visible = True
+            txtdLOGIP.Visible = True
+            lblPortNo.Visible = True
+            txtPortNo.Visible = True
+            lblgateway.Visible = True
+            txtgport.Visible = True
+            btnConnect.Visible = True
+            btnDisconnect.Visible = True
+            txtIncoming.Text = ""
+            Timer1.Enabled = False
+            lblMessage.Text = ""
+        End If
+    End Sub
+
+    Private Sub cboCOMs_SelectedIndexChanged(sender As System.Object, e As System.EventArgs)
+        TimerTCP1.Enabled = False
+        TimerTCP2.Enabled = False
+
+        ComPort = CInt(Val(cboCOMs.Text) - 1) 'Which COM port do we use?
+        Dim result As Integer
+        If OnLineFlag Then 'if already online
+            OnLineFlag = False 'set offline
+            result = SioSleep(300)
+            result = SioDone(ComPort)
+            DisplayLine("[COM" & LTrim(Str(1 + ComPort)) & " offline]")
+        End If
+        strIncoming = Nothing  ' reset the pointer for incoming data
+        Message.Clear()
+        Dim InSize, OutSize As Integer
+        InSize = 1024
+        OutSize = 1024
+        result = SioReset(ComPort, InSize, OutSize)
+        If result < 0 Then
+            ShowError(result)
+            Exit Sub
+        End If
+        result = SioBaud(ComPort, BaudRate)
+        result = SioDTR(ComPort, 83)
+        result = SioRTS(ComPort, 83)
+
+        result = SioParms(ComPort, 0, 0, 8)
+
+        OnLineFlag = True ' set online
+        lblMessage.Text = "COM" & LTrim(Str(1 + ComPort)) & " open"
+        Message.Focus()   ' give the message box the focus
+        DisplayLine("[COM" & LTrim(Str(1 + ComPort)) & " open]")
+        CheckMeshMode()
+    End Sub
+
+    Private Sub btnRefresh_Click(sender As System.Object, e As System.EventArgs)
+        Dim result As Integer
+        Try
+            If serialPort.IsOpen Then
+                serialPort.Close()
+            End If
+            Dim TestPort, NumberOfPorts As Integer
+            NoWait = True
+            TimerW.Enabled = False
+            cboCOMs.Items.Clear()
+            cboCOMs.Text = ""
+            OnLineFlag = False
+            result = SioSleep(300)
+            result = SioDone(ComPort)
+            DisplayLine("[COM" & LTrim(Str(1 + ComPort)) & " offline]")
+            For TestPort = 0 To 255  'Find all valid ports on this computer
+                result = SioReset(TestPort, 512, 512) 'try to initialize each port
+                If result < 0 Then
+                Else 'port is available 
+                    NumberOfPorts = NumberOfPorts + 1
+                    cboCOMs.Items.Add(1 + TestPort)
+                    result = SioDone(TestPort)
+                End If
+            Next
+
+            DisplayLine(Str(NumberOfPorts) & " port(s) found")
+            strIncoming = Nothing  ' reset the pointer for incoming data
+            strFinishedLine = Nothing
+        Catch ex As Exception
+            Me.WriteLog(Date.Now.ToString & " " & ex.Message, "ERROR in Refresh_Button_Click:", "d-LOG has encountered an error, check Logfile for details")
+        End Try
+
+    End Sub
+    Private Sub btnSP10_Click(sender As System.Object, e As System.EventArgs)
+        TestMode = True
+        SendValCoord("ST", "EA56")
+        SecTimer.Enabled = True
+        Do While SecTimer.Enabled
+            Application.DoEvents()
+        Loop
+        SPchanged = True
+        SendValCoord("SP", "10")
+        Message.AppendText(vbCrLf & "WARNING: Radios should not be left in wake mode due to high battery drain")
+    End Sub
+
+End Class
