@@ -159,6 +159,8 @@ Partial Public Class dMESH
 
             Case "M"
                 DisplayLine(vbNewLine & My.Settings.Logmode) 'tell user
+            Case "H"
+                DisplayLine(vbNewLine & My.Settings.ChosenHold) 'tell user
             Case "N"
                 'check if we are doing a Data download
                 If DataDL Then
@@ -188,8 +190,8 @@ Partial Public Class dMESH
                             'need to set the progress bar higher for larger incoming downloads
                             ProgressBar1.Value = 0
                             Me.Message.AppendText(vbNewLine & "Parsing d-LOGGER data, please wait..." & vbNewLine)
-                            ' Index 1 is never parsed. Payloads containing "X" are skipped below.
-                            For n = 2 To intReadingPos
+                            ' Every stored reading, from index 1, is parsed. Payloads containing "X" are skipped below.
+                            For n = 1 To intReadingPos
 
                                 'increment progress bar
                                 If ProgressBar1.Value < ProgressBar1.Maximum Then ProgressBar1.Value += 1
@@ -214,7 +216,7 @@ Partial Public Class dMESH
 
     End Sub
 
-    Private Sub btnWake_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnWake_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWake.Click
         On Error Resume Next
 
         ProgressBar1.Value = 0
@@ -222,7 +224,7 @@ Partial Public Class dMESH
 
     End Sub
 
-    Private Sub btnSync_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSync_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSync.Click
 
         'add this to properly handle both TCP
 
@@ -395,7 +397,7 @@ Partial Public Class dMESH
 
     End Sub
 
-    Private Sub btnInterval_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnInterval_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInterval.Click
         'make it happen without the radio button
 
         If chkUseSerial.Checked Then
@@ -431,7 +433,7 @@ Partial Public Class dMESH
 
     End Sub
 
-    Private Sub btnMode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnMode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMode.Click
         'make it happen without the radio button
 
         If chkUseSerial.Checked Then
@@ -453,7 +455,7 @@ Partial Public Class dMESH
 
     End Sub
 
-    Private Sub btnExtract_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnExtract_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExtract.Click
         'make it happen without the radio button
 
         If chkUseSerial.Checked Then
@@ -492,7 +494,7 @@ Partial Public Class dMESH
 
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         'open XBee Pro 900HP Product Manual
         Dim mypath As String
         mypath = (My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Velvovo\dMESH\xbee_pro_900HP.pdf")
@@ -904,7 +906,7 @@ Partial Public Class dMESH
     End Sub
 
 
-    Private Sub OpenSensorFileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OpenSensorFileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenSensorFileToolStripMenuItem.Click
 
         Dim myfile As String
 
@@ -919,6 +921,292 @@ Partial Public Class dMESH
             Exit Sub
         End If
 
+    End Sub
+
+    Dim LoggerID As String 'ID of the d-LOGGER last connected, which names its data file
+
+    Private Sub dMESH_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        UserFilePath = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Velvovo\dMESH"
+        If Not Directory.Exists(UserFilePath) Then Directory.CreateDirectory(UserFilePath)
+        txtFilePath.Text = UserFilePath
+
+        ds = New DataSet
+        With ds.Tables.Add("radios").Columns
+            .Add("Address")
+            .Add("Identifier")
+            .Add("Type")
+            .Add("Status")
+            .Add("LastDiscover", GetType(Date))
+            .Add("ShortAddress")
+            .Add("Battery", GetType(Single))
+        End With
+        ds.Tables("radios").PrimaryKey = New DataColumn() {ds.Tables("radios").Columns("Address")}
+        MaxRows = ds.Tables("radios").Rows.Count
+
+        objTcp = New AxNetwork.Tcp
+        objTcp2 = New AxNetwork.Tcp
+        BaudRate = 9600 'the radios' default
+        serialPort = New SerialPort
+
+        'commands whose values the program reads or writes
+        With TreeView1.Nodes
+            .Add("Addressing").Nodes.Add("NI - Node Identifier")
+            .Add("Sleep Commands").Nodes.AddRange(New TreeNode() {New TreeNode("SM - Sleep Mode"), New TreeNode("SP - Sleep Period"), New TreeNode("ST - Time before Sleep")})
+            .Add("Diagnostics").Nodes.Add("DB - Received Signal Strength")
+        End With
+        TreeView1.ExpandAll()
+        btnReadVal.Enabled = True
+        LoadMapTree()
+    End Sub
+
+    Private Sub DisplayLine(ByVal text As String)
+        Message.AppendText(text)
+    End Sub
+
+    Private Sub DisplayString(ByVal text As String)
+        DisplayLine(text)
+    End Sub
+
+    Private Sub DisplayString2(ByVal text As String)
+        txtIncoming.AppendText(text)
+    End Sub
+
+    ''' <summary>
+    ''' Appends heading and detail to dmesh_logfile.log and shows the user's message.
+    ''' </summary>
+    Public Sub WriteLog(ByVal detail As String, ByVal heading As String, ByVal usermessage As String)
+        Dim logpath As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Velvovo\dMESH"
+        Directory.CreateDirectory(logpath)
+        File.AppendAllText(logpath & "\dmesh_logfile.log", heading & vbCrLf & detail & vbCrLf)
+        lblMessage.Text = usermessage
+    End Sub
+
+    ' SecTimer ends the senders' three-second waits; the other timers are only ever stopped.
+    Private Sub SecTimer_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles SecTimer.Tick, SecTimer1.Tick, TimerW.Tick, wintimer.Tick, tCountdown.Tick
+        CType(sender, Timer).Enabled = False
+    End Sub
+
+    ' Fires when the data stream stops before every reading has come.
+    Private Sub datatimer_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles datatimer.Tick
+        datatimer.Enabled = False
+        If DataDL Then
+            DataDL = False
+            mymode = ""
+            ProgressBar1.Value = 0
+            DisplayLine(vbNewLine & "Download stopped: " & intNumCRLF & " of " & numreadings & " readings received" & vbNewLine)
+        End If
+    End Sub
+
+    Private Sub LoadMapTree()
+        MapTree.Nodes.Clear()
+        Dim coord As TreeNode = MapTree.Nodes.Add("Coordinator")
+        For Each row As DataRow In ds.Tables("radios").Rows
+            coord.Nodes.Add(CStr(row("Address")), row("Identifier") & ", " & row("Address") & ", " & row("Type") & ", " & row("Status"))
+        Next
+        coord.ExpandAll()
+    End Sub
+
+    Private Sub MapTree_NodeMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles MapTree.NodeMouseClick
+        If e.Button = Windows.Forms.MouseButtons.Right And e.Node.Parent IsNot Nothing Then
+            MapTree.SelectedNode = e.Node
+            MyContextMenu.Show(MapTree, e.Location)
+        End If
+    End Sub
+
+    Private Sub DeleteRadioToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DeleteRadioToolStripMenuItem.Click
+        Dim i As Integer
+        If MapTree.SelectedNode Is Nothing OrElse MapTree.SelectedNode.Parent Is Nothing Then Exit Sub
+        ds.Tables("radios").Rows.Remove(ds.Tables("radios").Rows.Find(MapTree.SelectedNode.Name))
+        MaxRows = ds.Tables("radios").Rows.Count
+        txtAddress.Items.Clear()
+        txtAddress.Text = ""
+        For i = 0 To MaxRows - 1
+            txtAddress.Items.Add(ds.Tables("radios").Rows(i).Item(0) & ", " & ds.Tables("radios").Rows(i).Item(1))
+        Next
+        LoadMapTree()
+    End Sub
+
+    Private Sub cmdNIbroadcast_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdNIbroadcast.Click
+        BroadcastCommand("", "NI")
+    End Sub
+
+    Private Sub cmdDB_rssi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDB_rssi.Click
+        BroadcastCommand("", "DB")
+    End Sub
+
+    ''' <summary>
+    ''' Reads the AT value named by the node's first two letters from one radio (remote frame 17).
+    ''' </summary>
+    Private Sub ReadValue(ByVal mysel As String, ByVal radioaddr As String)
+        BroadcastCommand("", mysel, radioaddr)
+    End Sub
+
+    ''' <summary>
+    ''' Writes an AT value to one radio: as ASCII when useAscii is set, as hex pairs otherwise.
+    ''' </summary>
+    Private Sub SubmitValue(ByVal mysel As String, ByVal valtosend As String, ByVal radioaddr As String)
+        Dim hexval As String = valtosend
+        If useAscii Then
+            hexval = ""
+            For Each c As Char In valtosend
+                hexval = hexval & Hex(Asc(c)).PadLeft(2, "0"c)
+            Next
+        End If
+        BroadcastCommand(hexval, mysel, radioaddr)
+    End Sub
+
+    ''' <summary>
+    ''' Sends ":" and a command letter to the chosen d-LOGGER, with mymode set for its reply.
+    ''' </summary>
+    Private Sub SendLoggerCommand(ByVal newmode As String, ByVal letter As String, ByVal name As String)
+        If Not chkUseSerial.Checked AndAlso objTcp.ConnectionState <> 3 Then
+            Me.Message.Text = "Error: No TCP Connection"
+            Exit Sub
+        End If
+        DataDL = False
+        mymode = newmode
+        SendCommand(":" & letter)
+        DisplayLine(vbNewLine & "Sent " & name & " command to d-LOGGER")
+    End Sub
+
+    Private Sub btnSendC_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSendC.Click
+        SendLoggerCommand("C", "C", "connect")
+    End Sub
+
+    Private Sub btnErase_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnErase.Click
+        SendLoggerCommand("E", "E", "erase")
+    End Sub
+
+    Private Sub btnBattery_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBattery.Click
+        SendLoggerCommand("B", "B", "battery")
+    End Sub
+
+    ''' <summary>
+    ''' Reads the connect reply "ID-readings-interval-mode" and readies the download.
+    ''' </summary>
+    Private Sub GetHeader(ByVal header As String)
+        Dim fields() As String = Split(Trim(header), "-")
+        LoggerID = fields(0)
+        numreadings = CInt(fields(1))
+        lblID.Text = "d-LOGGER ID: " & LoggerID
+        lblnumreadings.Text = "Number of Readings: " & numreadings
+        lblTperiod.Text = "Time Period: " & fields(2)
+        lblmode.Text = "Data Mode: " & fields(3)
+        ReDim strReading(numreadings)
+        ProgressBar1.Value = 0
+        ProgressBar1.Maximum = numreadings
+        DisplayLine(vbNewLine & "Connected to d-LOGGER " & LoggerID & ", " & numreadings & " readings")
+    End Sub
+
+    ' The date format chosen on the toolbar, such as "yyyy/MM/dd".
+    Private Function ChosenDateFormat() As String
+        For Each item As ToolStripMenuItem In btnDateFormat.DropDownItems
+            If item.Checked Then Return item.Text.Replace("YYYY", "yyyy").Replace("DD", "dd")
+        Next
+        Return "yyyy/MM/dd"
+    End Function
+
+    ''' <summary>
+    ''' Appends one reading, "yyMMdd HHmmss value ...", to the logger's data file as date, time and
+    ''' values joined by the chosen delimiter.
+    ''' </summary>
+    Private Sub GetSlugDataFive(ByVal reading As String)
+        Dim fields() As String = Trim(reading).Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+        Dim stamp As Date
+        If fields.Length < 2 OrElse Not Date.TryParseExact(fields(0) & fields(1), "yyMMddHHmmss", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, stamp) Then Exit Sub
+        fields(0) = stamp.ToString(ChosenDateFormat(), Globalization.CultureInfo.InvariantCulture)
+        fields(1) = stamp.ToString("HH:mm:ss")
+        File.AppendAllText(UserFilePath & "\" & LoggerID & ".txt", String.Join(If(TabToolStripMenuItem.Checked, vbTab, ","), fields) & vbCrLf)
+        n = n + 1
+    End Sub
+
+    ' Shows the logger's clock, "yyMMdd HHmmss", in the chosen date format.
+    Private Sub Getslugdate(ByVal clock As String)
+        Dim stamp As Date = Date.ParseExact(Trim(clock), "yyMMdd HHmmss", Globalization.CultureInfo.InvariantCulture)
+        DisplayLine(vbNewLine & "d-LOGGER date/time: " & stamp.ToString(ChosenDateFormat() & " HH:mm:ss", Globalization.CultureInfo.InvariantCulture))
+    End Sub
+
+    Private Sub btndlogMode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btndlogMode.Click
+        If Not chkUseSerial.Checked AndAlso objTcp.ConnectionState <> 3 Then
+            Me.Message.Text = "Error: No TCP Connection"
+            Exit Sub
+        End If
+
+        My.Settings.IntervalForm = False
+        If dlgInterval.ShowDialog() = Windows.Forms.DialogResult.Cancel Then
+            Me.Message.AppendText(vbNewLine & "d-LOGGER mode change cancelled by user")
+            Exit Sub
+        End If
+
+        DataDL = False
+        If My.Settings.ChangeMode Then
+            My.Settings.ChangeMode = False
+            mymode = "M"
+            SendCommand(":M" & My.Settings.Logmode & Chr(13))
+            SecTimer.Enabled = True
+            Do While SecTimer.Enabled
+                Application.DoEvents()
+            Loop
+        End If
+        If My.Settings.ChangeHold Then
+            My.Settings.ChangeHold = False
+            mymode = "H"
+            SendCommand(":H" & My.Settings.ChosenHold & Chr(13))
+        End If
+    End Sub
+
+    Private Sub btnFilePath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFilePath.Click
+        FolderBrowserDialog1.SelectedPath = UserFilePath
+        If FolderBrowserDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            UserFilePath = FolderBrowserDialog1.SelectedPath
+            txtFilePath.Text = UserFilePath
+        End If
+    End Sub
+
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        OpenFile(UserFilePath)
+    End Sub
+
+    ' Opens a file or folder with the system's program, and says so when it cannot.
+    Private Sub OpenFile(ByVal filepath As String)
+        Try
+            Process.Start(filepath)
+        Catch ex As Exception
+            DisplayLine(vbNewLine & "Could not open " & filepath & ": " & ex.Message)
+        End Try
+    End Sub
+
+    ' Each date format and delimiter item checks itself and unchecks the others of its menu.
+    Private Sub MenuChoice_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles YYYYMMDDToolStripMenuItem.Click, MMDDYYYYToolStripMenuItem.Click, DDMMYYYYToolStripMenuItem.Click, CommaToolStripMenuItem.Click, TabToolStripMenuItem.Click
+        For Each item As ToolStripMenuItem In CType(sender, ToolStripMenuItem).Owner.Items
+            item.Checked = item Is sender
+        Next
+    End Sub
+
+    Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
+        If OpenFileDialog2.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
+        n = 0
+        For Each line As String In File.ReadAllLines(OpenFileDialog2.FileName)
+            GetSlugDataFive(line)
+        Next
+        DisplayLine(vbNewLine & n & " readings imported to " & UserFilePath & "\" & LoggerID & ".txt")
+    End Sub
+
+    Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
+        OpenFile(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Velvovo\dMESH\dmesh_logfile.log")
+    End Sub
+
+    Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
+        MsgBox(Me.Text, MsgBoxStyle.Information, "About")
+    End Sub
+
+    Private Sub ToolStripButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.Click
+        Dim appPath As String = Application.StartupPath & "\VCP_driver_setup.exe"
+        Try
+            System.Diagnostics.Process.Start(appPath)
+        Catch ex As Exception
+            MsgBox("Could not find the VCP (COM) driver installer in:" & vbCrLf & appPath)
+        End Try
     End Sub
 
 End Class

@@ -48,9 +48,183 @@ Partial Public Class dMESH
 
 #Region "TCP Functions"
 
+    Private Sub btnConnect_Click(sender As System.Object, e As System.EventArgs) Handles btnConnect.Click
+        Try
+            objTcp.Disconnect()
+            objTcp2.Disconnect()
+            objTcp.Connect(txtdLOGIP.Text, CInt(txtPortNo.Text))
+            If txtgport.Text <> "" Then objTcp2.Connect(txtdLOGIP.Text, CInt(txtgport.Text))
+            FirstOK = True
+            TimerTCP1.Enabled = True
+            TimerTCP2.Enabled = True
+            DisplayString2(vbCrLf & "Gateway connected at " & TimeOfDay)
+        Catch ex As Exception
+            DisplayString2(vbCrLf & "Gateway not connected: " & ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Sends a local AT command (frame type 08) to the coordinator, with no value.
+    ''' </summary>
+    Private Sub SendATcommand(ByVal atcommand As String)
+        SendValCoord(atcommand, "")
+    End Sub
+
+    ''' <summary>
+    ''' Asks the coordinator for SM, SP and ST; their replies show the mesh's mode and cycle.
+    ''' </summary>
+    Private Sub CheckMeshMode()
+        For Each atcommand As String In New String() {"SM", "SP", "ST"}
+            SendATcommand(atcommand)
+            SecTimer.Enabled = True
+            Do While SecTimer.Enabled
+                Application.DoEvents()
+            Loop
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Handles one whole API frame, given as hex text with its length in hex characters.
+    ''' </summary>
+    Private Sub ParseIncoming(ByVal hexframe As String, ByVal framelen As Integer)
+        Dim statustext() As String = {"OK", "ERROR", "Invalid Command", "Invalid Parameter", "Tx Failure"}
+        Dim frame(framelen \ 2 - 1) As Byte
+        Dim i, sum As Integer
+        Dim atcommand, address, value, status As String
+
+        For i = 0 To UBound(frame)
+            frame(i) = Convert.ToByte(Mid(hexframe, 2 * i + 1, 2), 16)
+            If i >= 3 Then sum = sum + frame(i)
+        Next
+        If chkShowPackets.Checked Then DisplayString(vbNewLine & "RX: " & hexframe)
+        If sum Mod 256 <> &HFF Then
+            DisplayString(vbNewLine & "Error: checksum of received frame is wrong")
+            Exit Sub
+        End If
+
+        Select Case frame(3)
+            Case &H88 'local AT command response
+                atcommand = Chr(frame(5)) & Chr(frame(6))
+                status = statustext(Math.Min(frame(7), 4))
+                value = Mid(hexframe, 17, framelen - 18)
+                If atcommand = "ND" And value <> "" Then
+                    address = Mid(value, 5, 16)
+                    value = Mid(value, 21)
+                    i = InStr(value, "00")
+                    Do While i > 0 And i Mod 2 = 0 'the identifier ends at a zero byte
+                        i = InStr(i + 1, value, "00")
+                    Loop
+                    AddRadioToDB(address, HexToText(Mid(value, 1, i - 1)), RadioType(Mid(value, i + 6, 2)))
+                    value = address & ", " & HexToText(Mid(value, 1, i - 1))
+                ElseIf atcommand = "SM" And value <> "" Then
+                    ModeShouldBe = Val("&H" & value)
+                    lblmesh.Text = "Mesh mode: SM " & value & IIf(ModeShouldBe = 0, " (awake)", " (sleep)")
+                ElseIf atcommand = "SP" And value <> "" Then
+                    lblmycycle.Text = "Sleep " & Val("&H" & value) / 100 & " s"
+                ElseIf atcommand = "ST" And value <> "" Then
+                    lblmycycle.Text = lblmycycle.Text & ", wake " & Val("&H" & value) / 1000 & " s"
+                ElseIf atcommand = "SP" And SPchanged Then
+                    SPchanged = False
+                    If TestMode Then
+                        DisplayString(vbNewLine & "TEST MODE set: radios stay awake")
+                    Else
+                        DisplayString(vbNewLine & "New radio cycle set")
+                    End If
+                End If
+                ShowReadValue(atcommand, value)
+                DisplayString(vbNewLine & "Coordinator " & atcommand & ": " & status & " " & value)
+
+            Case &H97 'remote AT command response
+                address = Mid(hexframe, 11, 16)
+                atcommand = Chr(frame(15)) & Chr(frame(16))
+                status = statustext(Math.Min(frame(17), 4))
+                value = Mid(hexframe, 37, framelen - 38)
+                If atcommand = "NI" And value <> "" Then
+                    AddRadioToDB(address, HexToText(value), "")
+                ElseIf atcommand = "DB" And value <> "" Then
+                    CheckRadioList(address, "-" & Val("&H" & value) & " dBm")
+                End If
+                ShowReadValue(atcommand, value)
+                DisplayString(vbNewLine & "Radio " & address & " " & atcommand & ": " & status & " " & value)
+
+            Case &H8B 'transmit status
+                If frame(8) = 0 Then
+                    DisplayString(vbNewLine & "Delivery status: Success")
+                Else
+                    DisplayString(vbNewLine & "Delivery status: failed (" & Hex(frame(8)) & ")")
+                End If
+
+            Case &H90 'received packet
+                ParsePayload(HexToText(Mid(hexframe, 31, framelen - 32)))
+        End Select
+    End Sub
+
+    ' A value read for the command chosen in TreeView1 lands in txtNodetext, as text for NI.
+    Private Sub ShowReadValue(ByVal atcommand As String, ByVal value As String)
+        If value = "" Or TreeView1.SelectedNode Is Nothing Then Exit Sub
+        If Not TreeView1.SelectedNode.Text.StartsWith(atcommand & " -") Then Exit Sub
+        If atcommand = "NI" Then value = HexToText(value)
+        txtNodetext.Text = value
+    End Sub
+
+    Private Function HexToText(ByVal hexvalue As String) As String
+        Dim i As Integer
+        HexToText = ""
+        For i = 1 To Len(hexvalue) - 1 Step 2
+            HexToText = HexToText & Chr(CInt("&H" & Mid(hexvalue, i, 2)))
+        Next
+    End Function
+
+    Private Function RadioType(ByVal devicetype As String) As String
+        Select Case devicetype
+            Case "00"
+                Return "Coordinator"
+            Case "01"
+                Return "Router"
+            Case Else
+                Return "End Device"
+        End Select
+    End Function
+
+    Private Sub Timer1_Tick(sender As System.Object, e As System.EventArgs) Handles Timer1.Tick
+        Dim i, count As Integer
+        If Not OnLineFlag Then Exit Sub
+        If SendFirst > 0 And SendNext >= SendFirst Then
+            Dim outbytes(SendNext - SendFirst) As Byte
+            For i = 0 To UBound(outbytes)
+                outbytes(i) = Asc(Mid(SendBuffer, SendFirst + i, 1))
+            Next
+            SendFirst = SendNext + 1
+            count = SioPuts(ComPort, outbytes, outbytes.Length)
+            If count < 0 Then ShowError(count)
+        End If
+        Dim inbytes(1023) As Byte
+        count = SioGets(ComPort, inbytes, 1024)
+        If count > 0 Then
+            ReDim Preserve inbytes(count - 1)
+            ReadFrames(inbytes)
+        End If
+    End Sub
+
+    Private Sub ShowError(ByVal code As Integer)
+        Dim reason As String
+        Select Case code
+            Case IE_BADID
+                reason = "no such port"
+            Case IE_OPEN
+                reason = "the port cannot be opened"
+            Case IE_NOPEN
+                reason = "the port is not open"
+            Case Else
+                reason = "error " & code
+        End Select
+        lblMessage.Text = "COM" & LTrim(Str(1 + ComPort)) & ": " & reason
+        DisplayLine("[COM" & LTrim(Str(1 + ComPort)) & " error: " & reason & "]")
+    End Sub
+
 #End Region
 
-    Private Sub DeleteSensorFileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DeleteSensorFileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteSensorFileToolStripMenuItem.Click
         MsgBox("i would have deleted this file on click here")
     End Sub
 
@@ -58,20 +232,26 @@ Partial Public Class dMESH
 #Region "TCP Buttons"
     Private Sub TimerTCP1_Tick(sender As System.Object, e As System.EventArgs) Handles TimerTCP1.Tick
         Dim strRec As String 'Received data
+        'check if there is data to be received
+        If objTcp.HasData Then
+            strRec = objTcp.ReceiveBytes 'retrieve any data that has been buffered
+            If strRec = "" Then Exit Sub
+            ReadFrames(System.Text.Encoding.GetEncoding(28591).GetBytes(strRec))
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Collects received bytes as hex in strIncoming and hands each whole API frame to ParseIncoming;
+    ''' TimerTCP1 and Timer1 (serial) both call it.
+    ''' </summary>
+    Private Sub ReadFrames(ByVal bytes() As Byte)
         Dim h As String
         Dim packetlen As Single
         Dim l As Integer
         Dim u As String
         Dim p As String
         Dim dataout As String
-        Dim bytes() As Byte
         Dim i As Long
-        'check if there is data to be received
-        If objTcp.HasData Then
-            strRec = objTcp.ReceiveBytes 'retrieve any data that has been buffered
-            If strRec = "" Then Exit Sub
-
-            bytes = System.Text.Encoding.GetEncoding(28591).GetBytes(strRec)
 
             For i = 0 To UBound(bytes)
                 h = Hex(bytes(i))
@@ -105,12 +285,10 @@ Partial Public Class dMESH
 
             Next
 
-        End If
-
     End Sub
 
 
-    Private Sub TimerTCP2_Tick(sender As System.Object, e As System.EventArgs)
+    Private Sub TimerTCP2_Tick(sender As System.Object, e As System.EventArgs) Handles TimerTCP2.Tick
         Dim strRec As String 'Received data
 
         If objTcp2.HasData Then
@@ -138,21 +316,21 @@ Partial Public Class dMESH
     End Sub
 
 
-    Private Sub cmdND_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdND_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdND.Click
         If Not chkUseSerial.Checked Then
             If Not objTcp.ConnectionState = 3 Then
                 Message.Text = "Error: No TCP Connection"
                 Exit Sub
             End If
         End If
-        If DLdata Then
+        If DataDL Then
             lblMessage.Text = "Please wait for data to finish downloading..."
             Exit Sub
         End If
         SendATcommand("ND")
     End Sub
 
-    Private Sub cmdCheckSS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdCheckSS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCheckSS.Click
         If chkUseSerial.Checked Then
         Else
             If Not objTcp.ConnectionState = 3 Then
@@ -175,7 +353,7 @@ Partial Public Class dMESH
         objTcp2.SendString("REDEPLOY_NOW")
     End Sub
 
-    Private Sub cmdSubmitSleep_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdSubmitSleep_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSubmitSleep.Click
         Dim Radio As Single, RadioSan As Single
         Dim SPtime As Single, STtime As Single
         Dim strSP As String, strST As String
@@ -219,9 +397,9 @@ Partial Public Class dMESH
                 Radio = 1800
             Case "1 hour"
                 Radio = 3600
-            Case "2 hour"
+            Case "2 hours"
                 Radio = 7200
-            Case "4 hour"
+            Case "4 hours"
                 Radio = 14400
             Case Else
                 Message.AppendText(vbCrLf & "There was an error trying to change sleep period. Please try again")
@@ -301,14 +479,13 @@ Partial Public Class dMESH
         End If
     End Sub
 
-    Private Sub cmdSaveAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdSaveAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSaveAll.Click
         SendATcommand("WR")
     End Sub
 
 
-    Private Sub BroadcastCommand(ByVal smode As String, ByVal mycommand As String)
+    Private Sub BroadcastCommand(ByVal smode As String, ByVal mycommand As String, Optional ByVal bcastaddr As String = "000000000000FFFF")
         Dim mystring, total, byte1, byte2, thebytes, csum, mymode As String
-        Dim bcastaddr As String = "000000000000FFFF"
         Dim strlen, pointer As Integer
         strlen = Len(smode)
         If strlen Mod 2 = 0 Then
@@ -352,15 +529,15 @@ Partial Public Class dMESH
         End If
     End Sub
 
-    Private Sub btnBroadcastWR_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnBroadcastWR_Click(sender As System.Object, e As System.EventArgs) Handles btnBroadcastWR.Click
         BroadcastCommand("", "WR")
     End Sub
 
-    Private Sub btnBroadcast_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnBroadcast_Click(sender As System.Object, e As System.EventArgs) Handles btnBroadcast.Click
         BroadcastCommand("", "%V")
     End Sub
 
-    Private Sub cmdInitialize_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdInitialize_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdInitialize.Click
         If Not chkUseSerial.Checked Then
             If Not objTcp.ConnectionState = 3 Then
                 Message.Text = "Error: No TCP Connection"
@@ -393,8 +570,8 @@ Partial Public Class dMESH
             Next
         Else
             Dim outstring As String
-            outstring = Chr(&H7E) & Chr(&H0) & Chr(&H10) & Chr(&H17) & Chr(&H1) & Chr(0) & Chr(0) & Chr(0) & Chr(0) &
-                Chr(0) & Chr(0) & Chr(0) & Chr(0) & Chr(0) & Chr(0) & Chr(255) & Chr(255) & Chr(255) & Chr(254) &
+            outstring = Chr(&H7E) & Chr(&H0) & Chr(&H10) & Chr(&H10) & Chr(&H1) & Chr(0) & Chr(0) & Chr(0) & Chr(0) &
+                Chr(0) & Chr(0) & Chr(255) & Chr(255) & Chr(255) & Chr(254) &
                 Chr(0) & Chr(0) & Chr(&H3A) & Chr(&H5A) & Chr(&H5F)
             SendBuffer = outstring
             SendFirst = 1
@@ -463,7 +640,7 @@ Partial Public Class dMESH
 
 
 
-    Private Sub btnDisconnect_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnDisconnect_Click(sender As System.Object, e As System.EventArgs) Handles btnDisconnect.Click
         If objTcp.ConnectionState = 3 Then
             objTcp.Sleep(100)
             objTcp.Disconnect()
@@ -479,7 +656,7 @@ Partial Public Class dMESH
     Private Sub Label7_DoubleClick(sender As System.Object, e As System.EventArgs)
     End Sub
 
-    Private Sub chkShowLogfile_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub chkShowLogfile_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chkShowLogfile.CheckedChanged
         On Error Resume Next
         If Me.chkShowLogfile.Checked Then
             Dim lfpath As String
@@ -497,7 +674,7 @@ Partial Public Class dMESH
     End Sub
 
 
-    Private Sub chkUseSerial_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub chkUseSerial_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chkUseSerial.CheckedChanged
         Dim result As Integer
         If chkUseSerial.Checked Then
             ''''''''''''SERIAL''''''''''''''''''''
@@ -548,7 +725,7 @@ Partial Public Class dMESH
         End If
     End Sub
 
-    Private Sub cboCOMs_SelectedIndexChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub cboCOMs_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cboCOMs.SelectedIndexChanged
         TimerTCP1.Enabled = False
         TimerTCP2.Enabled = False
 
@@ -583,7 +760,7 @@ Partial Public Class dMESH
         CheckMeshMode()
     End Sub
 
-    Private Sub btnRefresh_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnRefresh_Click(sender As System.Object, e As System.EventArgs) Handles btnRefresh.Click
         Dim result As Integer
         Try
             If serialPort.IsOpen Then
@@ -616,7 +793,7 @@ Partial Public Class dMESH
         End Try
 
     End Sub
-    Private Sub btnSP10_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnSP10_Click(sender As System.Object, e As System.EventArgs) Handles btnSP10.Click
         TestMode = True
         SendValCoord("ST", "EA56")
         SecTimer.Enabled = True

@@ -1,5 +1,21 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class dMESH
     Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
 
     Friend WithEvents lblMessage As System.Windows.Forms.Label
     Friend WithEvents SecTimer As System.Windows.Forms.Timer
@@ -61,4 +77,55 @@ Partial Class dMESH
     Friend WithEvents txtFilePath As System.Windows.Forms.Label
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents selRadioPanel As System.Windows.Forms.Panel
+    Friend WithEvents BtnNext As System.Windows.Forms.Button
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents DeleteSensorFileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox_radio As System.Windows.Forms.GroupBox
+    Friend WithEvents ImageList2 As System.Windows.Forms.ImageList
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents OpenSensorFileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents Window_Panel As System.Windows.Forms.Panel
+    Friend WithEvents btnAddNew As System.Windows.Forms.Button
+    Friend WithEvents btnBattery As System.Windows.Forms.Button
+    Friend WithEvents btnBroadcast As System.Windows.Forms.Button
+    Friend WithEvents btnBroadcastWR As System.Windows.Forms.Button
+    Friend WithEvents btnChangeHP As System.Windows.Forms.Button
+    Friend WithEvents btnEdit As System.Windows.Forms.Button
+    Friend WithEvents btnErase As System.Windows.Forms.Button
+    Friend WithEvents btnExtract As System.Windows.Forms.Button
+    Friend WithEvents btnInterval As System.Windows.Forms.Button
+    Friend WithEvents btnLastDL As System.Windows.Forms.Button
+    Friend WithEvents btnMode As System.Windows.Forms.Button
+    Friend WithEvents btnPrev As System.Windows.Forms.Button
+    Friend WithEvents btnSP10 As System.Windows.Forms.Button
+    Friend WithEvents btnSendC As System.Windows.Forms.Button
+    Friend WithEvents btnSync As System.Windows.Forms.Button
+    Friend WithEvents btnWake As System.Windows.Forms.Button
+    Friend WithEvents btndlogMode As System.Windows.Forms.Button
+    Friend WithEvents chkShowPackets As System.Windows.Forms.CheckBox
+    Friend WithEvents chkSound As System.Windows.Forms.CheckBox
+    Friend WithEvents chkUpload As System.Windows.Forms.CheckBox
+    Friend WithEvents cmdCheckSS As System.Windows.Forms.Button
+    Friend WithEvents cmdDB_rssi As System.Windows.Forms.Button
+    Friend WithEvents cmdInitialize As System.Windows.Forms.Button
+    Friend WithEvents cmdND As System.Windows.Forms.Button
+    Friend WithEvents cmdSaveAll As System.Windows.Forms.Button
+    Friend WithEvents cmdSubmitSleep As System.Windows.Forms.Button
+    Friend WithEvents dLOGPanel As System.Windows.Forms.Panel
+    Friend WithEvents lblBattery As System.Windows.Forms.Label
+    Friend WithEvents lblID As System.Windows.Forms.Label
+    Friend WithEvents lblTperiod As System.Windows.Forms.Label
+    Friend WithEvents lblWaitPeriod As System.Windows.Forms.Label
+    Friend WithEvents lblmode As System.Windows.Forms.Label
+    Friend WithEvents lblmycycle As System.Windows.Forms.Label
+    Friend WithEvents lblsel As System.Windows.Forms.Label
+    Friend WithEvents txtIP As System.Windows.Forms.TextBox
 End Class
