@@ -1,0 +1,93 @@
+' Test helpers: the program's main form driven as a user drives it, and the gateway stand-in
+' started on free ports of this machine.
+Imports System.Net
+Imports System.Net.Sockets
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+Public Class GatewayStandIn
+    Implements IDisposable
+
+    Public ReadOnly DataPort As Integer = FreePort()
+    Public ReadOnly MonitorPort As Integer = FreePort()
+    Private ReadOnly process As Process
+
+    Public Sub New()
+        Dim exe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "stubs", "gateway", "bin", "Debug", "net48", "gateway.exe")
+        process = Diagnostics.Process.Start(New ProcessStartInfo("mono", """" & exe & """ " & DataPort & " " & MonitorPort) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        process.StandardOutput.ReadLine() 'it says so once it listens
+    End Sub
+
+    Public Shared Function FreePort() As Integer
+        Dim listener As New TcpListener(IPAddress.Loopback, 0)
+        listener.Start()
+        FreePort = CType(listener.LocalEndpoint, IPEndPoint).Port
+        listener.Stop()
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        process.Kill()
+        process.Dispose()
+    End Sub
+End Class
+
+Public Module UI
+
+    ' The main form as the program shows it, its three-second waits shortened.
+    Public Function OpenForm() As dMESH
+        Dim form As New dMESH
+        form.Show()
+        form.SecTimer.Interval = 400
+        Application.DoEvents()
+        Return form
+    End Function
+
+    ' Pumps the form's messages until the condition holds; False when it never does.
+    Public Function WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Double = 10) As Boolean
+        Dim deadline As Date = Date.Now.AddSeconds(seconds)
+        Do Until condition()
+            If Date.Now > deadline Then Return False
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
+        Return True
+    End Function
+
+    ' Pumps messages for a while, so that late answers would show.
+    Public Sub Pump(ByVal seconds As Double)
+        WaitFor(Function() False, seconds)
+    End Sub
+
+    ' Clicks a button as a user does: its tab is chosen first.
+    Public Sub Click(ByVal button As Button)
+        Dim parent As Control = button.Parent
+        Do Until TypeOf parent Is TabPage
+            parent = parent.Parent
+        Loop
+        CType(parent.Parent, TabControl).SelectedTab = CType(parent, TabPage)
+        Application.DoEvents()
+        button.PerformClick()
+    End Sub
+
+    Public Sub Connect(ByVal form As dMESH, ByVal gateway As GatewayStandIn, Optional ByVal monitor As Boolean = False)
+        form.txtdLOGIP.Text = "127.0.0.1"
+        form.txtPortNo.Text = gateway.DataPort
+        form.txtgport.Text = If(monitor, gateway.MonitorPort.ToString(), "")
+        Click(form.btnConnect)
+    End Sub
+
+    ' Answers the next dialog of type T that opens: fill sets its choices, then OK is clicked.
+    Public Sub Answer(Of T As Form)(ByVal fill As Action(Of T))
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   For Each open As Form In Application.OpenForms
+                                       If TypeOf open Is T AndAlso open.Visible Then
+                                           timer.Stop()
+                                           fill(CType(open, T))
+                                           Return
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+    End Sub
+End Module
