@@ -117,12 +117,12 @@ Partial Public Class dMESH
                     AddRadioToDB(address, HexToText(Mid(value, 1, i - 1)), RadioType(Mid(value, i + 6, 2)))
                     value = address & ", " & HexToText(Mid(value, 1, i - 1))
                 ElseIf atcommand = "SM" And value <> "" Then
-                    ModeShouldBe = Val("&H" & value)
+                    ModeShouldBe = Convert.ToInt32(value, 16)
                     lblmesh.Text = "Mesh mode: SM " & value & IIf(ModeShouldBe = 0, " (awake)", " (sleep)")
                 ElseIf atcommand = "SP" And value <> "" Then
-                    lblmycycle.Text = "Sleep " & Val("&H" & value) / 100 & " s"
+                    lblmycycle.Text = "Sleep " & Convert.ToInt32(value, 16) / 100 & " s"
                 ElseIf atcommand = "ST" And value <> "" Then
-                    lblmycycle.Text = lblmycycle.Text & ", wake " & Val("&H" & value) / 1000 & " s"
+                    lblmycycle.Text = lblmycycle.Text & ", wake " & Convert.ToInt32(value, 16) / 1000 & " s"
                 ElseIf atcommand = "SP" And SPchanged Then
                     SPchanged = False
                     If TestMode Then
@@ -142,7 +142,7 @@ Partial Public Class dMESH
                 If atcommand = "NI" And value <> "" Then
                     AddRadioToDB(address, HexToText(value), "")
                 ElseIf atcommand = "DB" And value <> "" Then
-                    CheckRadioList(address, "-" & Val("&H" & value) & " dBm")
+                    CheckRadioList(address, "-" & Convert.ToInt32(value, 16) & " dBm")
                 End If
                 ShowReadValue(atcommand, value)
                 DisplayString(vbNewLine & "Radio " & address & " " & atcommand & ": " & status & " " & value)

@@ -1,6 +1,5 @@
 ' Stand-in for the AxNetwork Tcp object (the network component the program drives for its gateway
 ' connections), written over System.Net.Sockets with only the members the program calls.
-Imports System.Net.Sockets
 
 Namespace AxNetwork
 

@@ -1,8 +1,6 @@
 ' Stand-in for the serial communications library whose Sio functions the program calls.
 ' Port n is COM(n+1), the device /dev/ttyS<n>, opened as a FileStream with a reader thread
 ' (Mono's SerialPort cannot open a pseudo-terminal). Errors come back as negative numbers.
-Imports System.IO
-Imports System.Collections.Generic
 
 Public Module SerialLibrary
 

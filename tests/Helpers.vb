@@ -1,7 +1,5 @@
 ' Test helpers: the program's main form driven as a user drives it, and the gateway stand-in
 ' started on free ports of this machine.
-Imports System.Net
-Imports System.Net.Sockets
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
@@ -76,18 +74,43 @@ Public Module UI
         Click(form.btnConnect)
     End Sub
 
-    ' Answers the next dialog of type T that opens: fill sets its choices, then OK is clicked.
+    ' Answers the next dialog of type T that opens: fill makes its choices and closes it.
     Public Sub Answer(Of T As Form)(ByVal fill As Action(Of T))
+        AnswerForm(Function(open) TypeOf open Is T, Sub(open) fill(CType(open, T)))
+    End Sub
+
+    ' Answers the next message box (Mono's MessageBoxForm) with OK, and keeps its text in the list given.
+    Public Sub AnswerMessageBox(ByVal shown As List(Of String))
+        AnswerForm(Function(open) open.GetType().Name = "MessageBoxForm",
+                   Sub(open)
+                       shown.Add(CStr(open.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(open)))
+                       open.DialogResult = DialogResult.OK
+                   End Sub)
+    End Sub
+
+    Private Sub AnswerForm(ByVal isIt As Func(Of Form, Boolean), ByVal fill As Action(Of Form))
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub()
                                    For Each open As Form In Application.OpenForms
-                                       If TypeOf open Is T AndAlso open.Visible Then
+                                       If isIt(open) AndAlso open.Visible Then
                                            timer.Stop()
-                                           fill(CType(open, T))
+                                           fill(open)
                                            Return
                                        End If
                                    Next
                                End Sub
         timer.Start()
     End Sub
+
+    ' An API frame: 7E, length, the frame data given in hex, and its checksum.
+    Public Function Frame(ByVal hexdata As String) As Byte()
+        Dim data As New List(Of Byte) From {&H7E, 0, CByte(hexdata.Length \ 2)}
+        Dim sum As Integer
+        For i As Integer = 0 To hexdata.Length - 2 Step 2
+            data.Add(Convert.ToByte(hexdata.Substring(i, 2), 16))
+            sum += data(data.Count - 1)
+        Next
+        data.Add(CByte(&HFF - sum Mod 256))
+        Return data.ToArray()
+    End Function
 End Module

@@ -4,11 +4,6 @@
 ' checked (a bad frame gets no answer) and every answer is computed from what the radios and
 ' loggers hold and what was sent.
 ' Usage: mono gateway.exe [dataport] [monitorport]
-Imports System.Collections.Generic
-Imports System.Net
-Imports System.Net.Sockets
-Imports System.Text
-Imports System.Threading
 
 Module Gateway
 
