@@ -1156,7 +1156,6 @@ Partial Public Class dMESH
     End Sub
 
     Private Sub btnFilePath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFilePath.Click
-        FolderBrowserDialog1.SelectedPath = UserFilePath
         If FolderBrowserDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             UserFilePath = FolderBrowserDialog1.SelectedPath
             txtFilePath.Text = UserFilePath

@@ -76,7 +76,7 @@ Public Module UI
 
     ' Answers the next dialog of type T that opens: fill makes its choices and closes it.
     Public Sub Answer(Of T As Form)(ByVal fill As Action(Of T))
-        AnswerForm(Function(open) TypeOf open Is T, Sub(open) fill(CType(open, T)))
+        AnswerForm(Function(open) TypeOf open Is T AndAlso open.Modal, Sub(open) fill(CType(open, T)))
     End Sub
 
     ' Answers the next message box (Mono's MessageBoxForm) with OK, and keeps its text in the list given.
@@ -100,6 +100,14 @@ Public Module UI
                                    Next
                                End Sub
         timer.Start()
+    End Sub
+
+    ' Clicks the button with that text in a dialog of the system's, such as a file dialog's Open.
+    Public Sub ClickButton(ByVal parent As Control, ByVal text As String)
+        For Each child As Control In parent.Controls
+            If TypeOf child Is Button AndAlso child.Text.Replace("&", "") = text Then CType(child, Button).PerformClick()
+            ClickButton(child, text)
+        Next
     End Sub
 
     ' An API frame: 7E, length, the frame data given in hex, and its checksum.

@@ -13,7 +13,7 @@ Module Gateway
         Public Values As New Dictionary(Of String, Byte())
         Public LoggerID As String
         Public Readings As New List(Of String)
-        Public ClockOffset As TimeSpan
+        Public ClockOffset As TimeSpan     ' the logger's clock less this machine's, until synced
         Public Interval As String = "05"
         Public Mode As String = "00"
         Public Holdoff As String = "0"
@@ -43,7 +43,7 @@ Module Gateway
     End Sub
 
     Private Function NewRadio(ByVal address As String, ByVal name As String, ByVal deviceType As Byte, ByVal loggerID As String, ByVal rssi As Byte, ByVal readings As Integer) As Radio
-        Dim r As New Radio With {.Address = address, .DeviceType = deviceType, .LoggerID = loggerID}
+        Dim r As New Radio With {.Address = address, .DeviceType = deviceType, .LoggerID = loggerID, .ClockOffset = TimeSpan.FromDays(-400)}
         r.Values("NI") = Encoding.ASCII.GetBytes(name)
         r.Values("SM") = {8}
         r.Values("SP") = {&H17, &H70}   ' 6000 x 10 ms
