@@ -1,0 +1,60 @@
+' Serial tests: /dev/ttyS9 (COM10) is linked by socat to the gateway stand-in's data port.
+Public Class SerialTests
+
+    Private Shared Function LinkSerialDevice(ByVal gateway As GatewayStandIn) As Process
+        Dim socat As Process = Process.Start(New ProcessStartInfo("socat", "pty,link=/dev/ttyS9,raw,echo=0 tcp:127.0.0.1:" & gateway.DataPort) With {.UseShellExecute = False})
+        Assert.True(WaitFor(Function() File.Exists("/dev/ttyS9"), 5))
+        Return socat
+    End Function
+
+    Private Shared Sub Unlink(ByVal socat As Process)
+        socat.Kill()
+        socat.WaitForExit()
+        File.Delete("/dev/ttyS9") 'a killed socat leaves its link behind
+    End Sub
+
+    <Fact>
+    Public Sub TheMeshRunsOverTheSerialPort()
+        Using gateway As New GatewayStandIn, form As dMESH = OpenForm()
+            Dim socat As Process = LinkSerialDevice(gateway)
+            Try
+                form.TabControl1.SelectedTab = form.TabPage4
+                form.chkUseSerial.Checked = True
+                Assert.Contains(10, form.cboCOMs.Items.Cast(Of Integer))
+                form.cboCOMs.SelectedItem = 10
+                Assert.Equal("COM10 open", form.lblMessage.Text)
+                Assert.Equal("Mesh mode: SM 07 (sleep)", form.lblmesh.Text)
+
+                Click(form.cmdND)
+                Assert.True(WaitFor(Function() form.txtAddress.Items.Count = 2))
+                form.txtAddress.SelectedIndex = 0
+                Dim datafile As String = Path.Combine(form.txtFilePath.Text, "DLG000042.txt")
+                File.Delete(datafile)
+                Click(form.btnSendC)
+                Assert.True(WaitFor(Function() form.lblnumreadings.Text = "Number of Readings: 12"))
+                Click(form.btnExtract)
+                Assert.True(WaitFor(Function() form.Message.Text.Contains("d-LOGGER DOWNLOAD COMPLETE")))
+                Assert.Equal(12, File.ReadAllLines(datafile).Length)
+
+                form.Message.Clear()
+                Click(form.btnRefresh)
+                Assert.Contains(10, form.cboCOMs.Items.Cast(Of Integer))
+                Assert.Contains("[COM10 offline]", form.Message.Text)
+            Finally
+                Unlink(socat)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub APortThatCannotOpenShowsItsError()
+        Using gateway As New GatewayStandIn, form As dMESH = OpenForm()
+            Dim socat As Process = LinkSerialDevice(gateway)
+            form.TabControl1.SelectedTab = form.TabPage4
+            form.chkUseSerial.Checked = True
+            Unlink(socat)
+            form.cboCOMs.SelectedItem = 10
+            Assert.Equal("COM10: no such port", form.lblMessage.Text)
+        End Using
+    End Sub
+End Class
