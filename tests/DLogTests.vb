@@ -4,12 +4,8 @@ Public Class DLogTests
 
     ' The main form connected to the stand-in, with the first logger chosen.
     Private Shared Function Connected(ByVal gateway As GatewayStandIn) As dMESH
-        Dim form As dMESH = OpenForm()
-        Connect(form, gateway)
-        Click(form.cmdND)
-        Assert.True(WaitFor(Function() form.txtAddress.Items.Count = 2))
-        form.txtAddress.SelectedIndex = 0
-        Return form
+        Connected = Discovered(gateway)
+        Connected.txtAddress.SelectedIndex = 0
     End Function
 
     Private Shared Sub ConnectLogger(ByVal form As dMESH)
@@ -140,12 +136,9 @@ Public Class DLogTests
         Dim listener As New TcpListener(IPAddress.Loopback, 0)
         listener.Start()
         Using form As dMESH = OpenForm()
-            form.txtdLOGIP.Text = "127.0.0.1"
-            form.txtPortNo.Text = CType(listener.LocalEndpoint, IPEndPoint).Port
-            Click(form.btnConnect)
             form.datatimer.Interval = 1000
             form.txtAddress.Text = Logger1 & ", LOGGER1"
-            Using client As TcpClient = listener.AcceptTcpClient(), stream As NetworkStream = client.GetStream()
+            Using client As TcpClient = ConnectToOwnGateway(form, listener), stream As NetworkStream = client.GetStream()
                 Dim send = Sub(payload As String)
                                Dim hex As String = String.Concat(payload.Select(Function(c) AscW(c).ToString("X2")))
                                Dim data As Byte() = Frame("90" & Logger1 & "FFFE01" & hex)

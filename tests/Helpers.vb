@@ -56,6 +56,28 @@ Public Module UI
         WaitFor(Function() False, seconds)
     End Sub
 
+    ' Node Discover, clicked; True once both of the stand-in's radios are listed.
+    Public Function Discover(ByVal form As dMESH) As Boolean
+        Click(form.cmdND)
+        Return WaitFor(Function() form.txtAddress.Items.Count = 2)
+    End Function
+
+    ' The main form connected to the stand-in, its radios discovered.
+    Public Function Discovered(ByVal gateway As GatewayStandIn) As dMESH
+        Dim form As dMESH = OpenForm()
+        Connect(form, gateway)
+        Assert.True(Discover(form))
+        Return form
+    End Function
+
+    ' Connects the form to a gateway of the test's own, listening on listener, and returns its side.
+    Public Function ConnectToOwnGateway(ByVal form As dMESH, ByVal listener As TcpListener) As TcpClient
+        form.txtdLOGIP.Text = "127.0.0.1"
+        form.txtPortNo.Text = CType(listener.LocalEndpoint, IPEndPoint).Port
+        Click(form.btnConnect)
+        Return listener.AcceptTcpClient()
+    End Function
+
     ' Clicks a button as a user does: its tab is chosen first.
     Public Sub Click(ByVal button As Button)
         Dim parent As Control = button.Parent

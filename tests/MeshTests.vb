@@ -3,16 +3,9 @@ Public Class MeshTests
     Private Const Logger1 As String = "0013A20040A1B201"
     Private Const Logger2 As String = "0013A20040A1B202"
 
-    Private Shared Function Discover(ByVal form As dMESH) As Boolean
-        Click(form.cmdND)
-        Return WaitFor(Function() form.txtAddress.Items.Count = 2)
-    End Function
-
     <Fact>
     Public Sub NodeDiscoverFillsTheRadioListAndMap()
-        Using gateway As New GatewayStandIn, form As dMESH = OpenForm()
-            Connect(form, gateway)
-            Assert.True(Discover(form))
+        Using gateway As New GatewayStandIn, form As dMESH = Discovered(gateway)
             Assert.Equal(Logger1 & ", LOGGER1", form.txtAddress.Items(0))
             Assert.Equal(Logger2 & ", LOGGER2", form.txtAddress.Items(1))
             Dim radios As TreeNodeCollection = form.MapTree.Nodes(0).Nodes
@@ -128,9 +121,7 @@ Public Class MeshTests
 
     <Fact>
     Public Sub DeleteRadioRemovesItFromListAndMap()
-        Using gateway As New GatewayStandIn, form As dMESH = OpenForm()
-            Connect(form, gateway)
-            Assert.True(Discover(form))
+        Using gateway As New GatewayStandIn, form As dMESH = Discovered(gateway)
             form.MapTree.SelectedNode = form.MapTree.Nodes(0).Nodes(Logger1)
             form.DeleteRadioToolStripMenuItem.PerformClick()
             Assert.Equal({Logger2 & ", LOGGER2"}, form.txtAddress.Items.Cast(Of String).ToArray())
@@ -144,10 +135,7 @@ Public Class MeshTests
         Dim listener As New TcpListener(IPAddress.Loopback, 0)
         listener.Start()
         Using form As dMESH = OpenForm()
-            form.txtdLOGIP.Text = "127.0.0.1"
-            form.txtPortNo.Text = CType(listener.LocalEndpoint, IPEndPoint).Port
-            Click(form.btnConnect)
-            Using client As TcpClient = listener.AcceptTcpClient(), stream As NetworkStream = client.GetStream()
+            Using client As TcpClient = ConnectToOwnGateway(form, listener), stream As NetworkStream = client.GetStream()
                 Dim reply As Byte() = Frame("8801575200") 'WR: OK
                 Dim bad As Byte() = CType(reply.Clone(), Byte())
                 bad(bad.Length - 1) += CByte(1)

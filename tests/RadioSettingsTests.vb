@@ -19,17 +19,9 @@ Public Class RadioSettingsTests
         Assert.True(WaitFor(Function() Split(form.Message.Text, " " & command & ": OK").Length > replies))
     End Sub
 
-    Private Shared Function Connected(ByVal gateway As GatewayStandIn) As dMESH
-        Dim form As dMESH = OpenForm()
-        Connect(form, gateway)
-        Click(form.cmdND)
-        Assert.True(WaitFor(Function() form.txtAddress.Items.Count = 2))
-        Return form
-    End Function
-
     <Fact>
     Public Sub ReadsARadiosIdentifierAsTextAndItsSleepPeriodAsHex()
-        Using gateway As New GatewayStandIn, form As dMESH = Connected(gateway)
+        Using gateway As New GatewayStandIn, form As dMESH = Discovered(gateway)
             form.txtAddress.SelectedIndex = 0
             Assert.Equal("LOGGER1", Read(form, "NI"))
             Assert.Equal("1770", Read(form, "SP"))
@@ -38,7 +30,7 @@ Public Class RadioSettingsTests
 
     <Fact>
     Public Sub WritesANewIdentifierAndReadsItBack()
-        Using gateway As New GatewayStandIn, form As dMESH = Connected(gateway)
+        Using gateway As New GatewayStandIn, form As dMESH = Discovered(gateway)
             form.txtAddress.SelectedIndex = 1
             Write(form, "NI", "TANK7")
             Assert.Equal("TANK7", Read(form, "NI"))
@@ -49,7 +41,7 @@ Public Class RadioSettingsTests
 
     <Fact>
     Public Sub ReadsAndWritesTheCoordinatorWithAnOddHexValuePadded()
-        Using gateway As New GatewayStandIn, form As dMESH = Connected(gateway)
+        Using gateway As New GatewayStandIn, form As dMESH = Discovered(gateway)
             form.txtAddress.Text = ""
             Assert.Equal("1770", Read(form, "SP"))
             Write(form, "SP", "3E8")
@@ -60,7 +52,7 @@ Public Class RadioSettingsTests
 
     <Fact>
     Public Sub AGroupNodeIsNotSent()
-        Using gateway As New GatewayStandIn, form As dMESH = Connected(gateway)
+        Using gateway As New GatewayStandIn, form As dMESH = Discovered(gateway)
             form.TreeView1.SelectedNode = form.TreeView1.Nodes(1)
             Dim shown As New List(Of String)
             Dim before As String = form.Message.Text
