@@ -122,7 +122,9 @@ Public Class MeshTests
     <Fact>
     Public Sub DeleteRadioRemovesItFromListAndMap()
         Using gateway As New GatewayStandIn, form As dMESH = Discovered(gateway)
-            form.MapTree.SelectedNode = form.MapTree.Nodes(0).Nodes(Logger1)
+            Dim rightClick As New TreeNodeMouseClickEventArgs(form.MapTree.Nodes(0).Nodes(Logger1), MouseButtons.Right, 1, 20, 20)
+            form.MapTree.GetType().GetMethod("OnNodeMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form.MapTree, {rightClick})
+            Assert.True(form.MyContextMenu.Visible)
             form.DeleteRadioToolStripMenuItem.PerformClick()
             Assert.Equal({Logger2 & ", LOGGER2"}, form.txtAddress.Items.Cast(Of String).ToArray())
             Assert.Single(form.MapTree.Nodes(0).Nodes.Cast(Of TreeNode))

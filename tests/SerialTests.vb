@@ -25,8 +25,10 @@ Public Class SerialTests
                 Assert.Equal("COM10 open", form.lblMessage.Text)
                 Assert.Equal("Mesh mode: SM 07 (sleep)", form.lblmesh.Text)
 
-                Click(form.cmdND)
-                Assert.True(WaitFor(Function() form.txtAddress.Items.Count = 2))
+                Assert.True(Discover(form))
+                form.chkShowPackets.Checked = True
+                Click(form.cmdInitialize)
+                Assert.True(WaitFor(Function() form.Message.Text.Contains("RX: 7E000E900013A20040A1B202")))
                 form.txtAddress.SelectedIndex = 0
                 Dim datafile As String = Path.Combine(form.txtFilePath.Text, "DLG000042.txt")
                 File.Delete(datafile)
