@@ -114,8 +114,9 @@ Partial Public Class dMESH
                     Do While i > 0 And i Mod 2 = 0 'the identifier ends at a zero byte
                         i = InStr(i + 1, value, "00")
                     Loop
-                    AddRadioToDB(address, HexToText(Mid(value, 1, i - 1)), RadioType(Mid(value, i + 6, 2)))
-                    value = address & ", " & HexToText(Mid(value, 1, i - 1))
+                    Dim identifier As String = HexToText(Mid(value, 1, i - 1))
+                    AddRadioToDB(address, identifier, RadioType(Mid(value, i + 6, 2)))
+                    value = address & ", " & identifier
                 ElseIf atcommand = "SM" And value <> "" Then
                     ModeShouldBe = Convert.ToInt32(value, 16)
                     lblmesh.Text = "Mesh mode: SM " & value & IIf(ModeShouldBe = 0, " (awake)", " (sleep)")
