@@ -7,6 +7,11 @@ Public Class ProgramTests
             Assert.Equal(23, form.ImageList1.Images.Count)
             Assert.Equal(8, form.ImageList2.Images.Count)
             Assert.True(Directory.Exists(form.txtFilePath.Text))
+            form.TabControl1.SelectedTab = form.TabPage3
+            Application.DoEvents()
+            For Each part As Control In {form.MapTree, form.GroupBox_radio, form.Window_Panel}
+                Assert.True(form.TabPage3.ClientRectangle.Contains(part.Bounds), part.Name & " lies outside its tab: " & part.Bounds.ToString())
+            Next
         End Using
     End Sub
 
