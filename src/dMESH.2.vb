@@ -1184,6 +1184,7 @@ Partial Public Class dMESH
 
     Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
         If OpenFileDialog2.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
+        If LoggerID = "" Then LoggerID = Path.GetFileNameWithoutExtension(OpenFileDialog2.FileName)
         n = 0
         For Each line As String In File.ReadAllLines(OpenFileDialog2.FileName)
             GetSlugDataFive(line)

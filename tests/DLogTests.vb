@@ -114,20 +114,28 @@ Public Class DLogTests
     Public Sub EditFilepathMovesTheDataAndImportFillsIt()
         Dim folder As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString())
         Directory.CreateDirectory(folder)
-        Dim capture As String = Path.Combine(folder, "capture.txt")
+        Dim capture As String = Path.Combine(Path.GetTempPath(), "tank7capture.txt")
         File.WriteAllLines(capture, {"261201 080000 1000 0245", "not a reading", "261201 080500 1007 0246"})
+        Dim readings As String() = {"2026/12/01,08:00:00,1000,0245", "2026/12/01,08:05:00,1007,0246"}
+        Dim import = Sub(form As dMESH)
+                         form.OpenFileDialog2.FileName = capture
+                         Answer(Of Form)(Sub(dialog) ClickButton(dialog, "Open"))
+                         form.ToolStripButton1.PerformClick()
+                     End Sub
         Using gateway As New GatewayStandIn, form As dMESH = Connected(gateway)
-            ConnectLogger(form)
             form.FolderBrowserDialog1.SelectedPath = folder
             Answer(Of Form)(Sub(dialog) dialog.DialogResult = DialogResult.OK)
             Click(form.btnFilePath)
             Assert.Equal(folder, form.txtFilePath.Text)
-            form.OpenFileDialog2.FileName = capture
-            Answer(Of Form)(Sub(dialog) ClickButton(dialog, "Open"))
-            form.ToolStripButton1.PerformClick()
-            Assert.Equal({"2026/12/01,08:00:00,1000,0245", "2026/12/01,08:05:00,1007,0246"}, File.ReadAllLines(Path.Combine(folder, "DLG000042.txt")))
+            import(form)
+            Assert.Equal(readings, File.ReadAllLines(Path.Combine(folder, "tank7capture.txt")))
+            Assert.False(File.Exists(Path.Combine(folder, ".txt")))
+            ConnectLogger(form)
+            import(form)
+            Assert.Equal(readings, File.ReadAllLines(Path.Combine(folder, "DLG000042.txt")))
         End Using
         Directory.Delete(folder, True)
+        File.Delete(capture)
     End Sub
 
     ' A download whose data stream stops short, from a gateway of the test's own.
