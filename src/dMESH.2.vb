@@ -92,6 +92,7 @@ Partial Public Class dMESH
                     If Len(strPayloads) > 6 Then
                         'now process battery value for display
                         myvalue = Trim(Mid(strPayloads, 4)) 'get rid of extra characters and spaces
+                        If Not IsNumeric(myvalue) Then Exit Sub 'no reading: nothing is shown or stored
                         ' The text from the fourth character on is the raw reading; "1234" becomes
                         ' 12.34 V after the divide below.
                         myread = Convert.ToSingle(myvalue) 'make it a single data type for calculation
@@ -692,7 +693,7 @@ Partial Public Class dMESH
             ' SendValCoord.
             radioaddr = "COORD"
         Else
-            radioaddr = Mid(Me.txtAddress.Text, 1, 16)
+            radioaddr = Me.txtAddress.Text
         End If
 
         'identify the value to send
@@ -717,10 +718,15 @@ Partial Public Class dMESH
             End If
         End If
 
+        If Not useAscii AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(myval, "^[0-9A-Fa-f]+$") Then
+            MsgBox("Enter hex values only (0-9, A-F)")
+            Exit Sub
+        End If
+
         If InStr(radioaddr, "COORD") Then
             SendValCoord(mystring, myval)
         Else
-            SubmitValue(mystring, myval, radioaddr)
+            SubmitValue(mystring, myval, Mid(radioaddr, 1, 16))
         End If
 
     End Sub

@@ -263,8 +263,11 @@ Partial Public Class dMESH
 
                 'packet found when strIncoming = xx7Eyyyy... etc.
 
-                'get the pointer of the header (7E) in strIncoming
+                'get the pointer of the header (7E) in strIncoming, at the start of a byte
                 l = InStr(strIncoming, "7E")
+                Do While l > 0 AndAlso l Mod 2 = 0
+                    l = InStr(l + 1, strIncoming, "7E")
+                Loop
 
                 'make sure there are enough bytes to read the packet length from strIncoming
                 If l > 0 AndAlso Len(strIncoming) - l > 4 Then
@@ -345,11 +348,9 @@ Partial Public Class dMESH
     End Sub
 
     Private Sub cmdRedeploy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        If Not chkUseSerial.Checked Then
-            If Not objTcp.ConnectionState = 3 Then
-                Message.Text = "Error: No TCP Connection"
-                Exit Sub
-            End If
+        If Not objTcp2.ConnectionState = 3 Then
+            Message.Text = "Error: No TCP Connection"
+            Exit Sub
         End If
         objTcp2.SendString("REDEPLOY_NOW")
     End Sub
@@ -695,6 +696,7 @@ Partial Public Class dMESH
 
 
             Dim TestPort, NumberOfPorts As Integer
+            cboCOMs.Items.Clear()
             For TestPort = 0 To 255 'Find all valid ports on this computer
                 result = SioReset(TestPort, 512, 512) 'try to initialize each port
                 If result < 0 Then
@@ -730,7 +732,6 @@ Partial Public Class dMESH
         TimerTCP1.Enabled = False
         TimerTCP2.Enabled = False
 
-        ComPort = CInt(Val(cboCOMs.Text) - 1) 'Which COM port do we use?
         Dim result As Integer
         If OnLineFlag Then 'if already online
             OnLineFlag = False 'set offline
@@ -738,6 +739,7 @@ Partial Public Class dMESH
             result = SioDone(ComPort)
             DisplayLine("[COM" & LTrim(Str(1 + ComPort)) & " offline]")
         End If
+        ComPort = CInt(Val(cboCOMs.Text) - 1) 'Which COM port do we use?
         strIncoming = Nothing  ' reset the pointer for incoming data
         Message.Clear()
         Dim InSize, OutSize As Integer

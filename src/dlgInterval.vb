@@ -6,10 +6,13 @@ Public Class dlgInterval
     End Sub
 
     ''' <summary>
-    ''' Choices are written to the settings as soon as a selection changes, so Cancel does not undo
-    ''' them.
+    ''' Choices are written to the settings as soon as a selection changes, so Cancel clears their
+    ''' change flags, and none of them is sent.
     ''' </summary>
     Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
+        My.Settings.ChangeInt = False
+        My.Settings.ChangeMode = False
+        My.Settings.ChangeHold = False
         Me.DialogResult = Windows.Forms.DialogResult.Cancel
         Me.Close()
     End Sub

@@ -6,6 +6,7 @@ Public Class dlgMode
     End Sub
 
     Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
+        My.Settings.ChangeMode = False
         Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.Close()
     End Sub
@@ -19,8 +20,8 @@ Public Class dlgMode
     End Sub
 
     ''' <summary>
-    ''' Settings are written as soon as an item is chosen, not on OK, so a later Cancel leaves
-    ''' Logmode and ChangeMode set.
+    ''' Settings are written as soon as an item is chosen, not on OK; Cancel clears ChangeMode, so
+    ''' the chosen Logmode is not sent.
     ''' </summary>
     Private Sub cboMode_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboMode.SelectedIndexChanged
         ' Matches the exact item texts added in Shown; renaming an item there without changing it

@@ -104,9 +104,24 @@ Public Class DLogTests
             Click(form.btndlogMode)
             Assert.True(WaitFor(Function() form.Message.Text.EndsWith(vbNewLine & "5")))
             Assert.Contains(vbNewLine & "01" & vbNewLine, form.Message.Text)
+            Answer(Of dlgInterval)(Sub(dialog)
+                                       dialog.cboMode.SelectedItem = "Regular"
+                                       dialog.Cancel_Button.PerformClick()
+                                   End Sub)
+            Click(form.btndlogMode)
+            Assert.True(form.Message.Text.EndsWith("d-LOGGER mode change cancelled by user"))
+            Answer(Of dlgInterval)(Sub(dialog) dialog.OK_Button.PerformClick())
+            Click(form.btndlogMode)
             ConnectLogger(form)
             Assert.Equal("Time Period: 01", form.lblTperiod.Text)
             Assert.Equal("Data Mode: 01", form.lblmode.Text)
+            Using modeForm As New dlgMode
+                modeForm.Show()
+                Application.DoEvents()
+                modeForm.cboMode.SelectedItem = "Regular"
+                modeForm.Cancel_Button.PerformClick()
+            End Using
+            Assert.False(Global.d_MESH.My.MySettings.Default.ChangeMode)
         End Using
     End Sub
 

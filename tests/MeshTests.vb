@@ -133,7 +133,7 @@ Public Class MeshTests
 
     ' The frame reading, fed by a gateway of the test's own.
     <Fact>
-    Public Sub FrameReadingDropsBadChecksumsAndJoinsSplitAndPairedFrames()
+    Public Sub FrameReadingDropsStrayBytesAndBadChecksumsAndJoinsSplitAndPairedFrames()
         Dim listener As New TcpListener(IPAddress.Loopback, 0)
         listener.Start()
         Using form As dMESH = OpenForm()
@@ -145,6 +145,7 @@ Public Class MeshTests
                 Assert.True(WaitFor(Function() form.Message.Text.Contains("checksum of received frame is wrong")))
                 Assert.DoesNotContain("WR: OK", form.Message.Text)
 
+                stream.Write({&H7, &HE1}, 0, 2) 'stray bytes whose hex text holds 7E across them
                 stream.Write(reply, 0, 5)
                 Pump(0.5)
                 Assert.DoesNotContain("WR: OK", form.Message.Text)

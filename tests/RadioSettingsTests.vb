@@ -40,13 +40,22 @@ Public Class RadioSettingsTests
     End Sub
 
     <Fact>
-    Public Sub ReadsAndWritesTheCoordinatorWithAnOddHexValuePadded()
+    Public Sub ReadsAndWritesTheCoordinatorWithAnOddHexValuePaddedAndRefusesOtherThanHex()
         Using gateway As New GatewayStandIn, form As dMESH = Discovered(gateway)
             form.txtAddress.Text = ""
             Assert.Equal("1770", Read(form, "SP"))
             Write(form, "SP", "3E8")
             Assert.Equal("03E8", Read(form, "SP"))
             Assert.Equal("COORD", Read(form, "NI"))
+            form.txtAddress.Text = "0013A20040000001, COORD" 'the coordinator's entry, as the list names it
+            Write(form, "SP", "7D0")
+            Assert.Equal("07D0", Read(form, "SP"))
+            Dim shown As New List(Of String)
+            AnswerMessageBox(shown)
+            Choose(form, "SP")
+            form.txtNodetext.Text = "7G0"
+            Click(form.btnSetVal)
+            Assert.Equal({"Enter hex values only (0-9, A-F)"}, shown)
         End Using
     End Sub
 

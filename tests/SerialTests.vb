@@ -1,22 +1,23 @@
 ' Serial tests: /dev/ttyS9 (COM10) is linked by socat to the gateway stand-in's data port.
 Public Class SerialTests
 
-    Private Shared Function LinkSerialDevice(ByVal gateway As GatewayStandIn) As Process
-        Dim socat As Process = Process.Start(New ProcessStartInfo("socat", "pty,link=/dev/ttyS9,raw,echo=0 tcp:127.0.0.1:" & gateway.DataPort) With {.UseShellExecute = False})
-        Assert.True(WaitFor(Function() File.Exists("/dev/ttyS9"), 5))
+    Private Shared Function LinkSerialDevice(ByVal gateway As GatewayStandIn, Optional ByVal device As String = "/dev/ttyS9") As Process
+        Dim socat As Process = Process.Start(New ProcessStartInfo("socat", "pty,link=" & device & ",raw,echo=0 tcp:127.0.0.1:" & gateway.DataPort) With {.UseShellExecute = False})
+        Assert.True(WaitFor(Function() File.Exists(device), 5))
         Return socat
     End Function
 
-    Private Shared Sub Unlink(ByVal socat As Process)
+    Private Shared Sub Unlink(ByVal socat As Process, Optional ByVal device As String = "/dev/ttyS9")
         socat.Kill()
         socat.WaitForExit()
-        File.Delete("/dev/ttyS9") 'a killed socat leaves its link behind
+        File.Delete(device) 'a killed socat leaves its link behind
     End Sub
 
     <Fact>
     Public Sub TheMeshRunsOverTheSerialPort()
         Using gateway As New GatewayStandIn, form As dMESH = OpenForm()
             Dim socat As Process = LinkSerialDevice(gateway)
+            Dim second As Process = LinkSerialDevice(gateway, "/dev/ttyS8")
             Try
                 form.TabControl1.SelectedTab = form.TabPage4
                 form.chkUseSerial.Checked = True
@@ -42,8 +43,14 @@ Public Class SerialTests
                 Click(form.btnRefresh)
                 Assert.Contains(10, form.cboCOMs.Items.Cast(Of Integer))
                 Assert.Contains("[COM10 offline]", form.Message.Text)
+
+                form.cboCOMs.SelectedItem = 10
+                form.cboCOMs.SelectedItem = 9 'a second port, chosen while COM10 is online
+                Assert.Equal("COM9 open", form.lblMessage.Text)
+                Assert.Equal(SerialLibrary.IE_NOPEN, SerialLibrary.SioBaud(9, 9600)) 'COM10 is closed
             Finally
                 Unlink(socat)
+                Unlink(second, "/dev/ttyS8")
             End Try
         End Using
     End Sub
