@@ -1,4 +1,4 @@
-' Serial tests: /dev/ttyS9 (COM10) is linked by socat to the gateway stand-in's data port.
+' Serial tests: /dev/ttyS9 (COM10), and /dev/ttyS8 (COM9) where a second port is needed, are linked by socat to the gateway stand-in's data port.
 Public Class SerialTests
 
     Private Shared Function LinkSerialDevice(ByVal gateway As GatewayStandIn, Optional ByVal device As String = "/dev/ttyS9") As Process
