@@ -11,7 +11,7 @@ Public Class dlgMode
         Me.Close()
     End Sub
 
-    Private Sub dlgInterval_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub dlgMode_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub
 
@@ -35,7 +35,7 @@ Public Class dlgMode
         My.Settings.ChangeMode = True
     End Sub
 
-    Private Sub dlgInterval_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub dlgMode_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         cboMode.Items.Clear()
         cboMode.Items.Add("Regular")
         cboMode.Items.Add("Push")
