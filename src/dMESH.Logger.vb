@@ -275,16 +275,15 @@ Partial Public Class dMESH
         Dim sendbytes() As Byte
         Dim sendchars As String
         Dim strlow As String
-        Dim strcheck As String
+        Dim sum As Integer
         Dim strfull As String
         Dim newlen As Integer
-        Dim randomaddress As String
+        Dim destaddress As String
         Dim checksum As String
         Dim j As Integer
         Dim k As Integer
         Dim i As Integer
         Dim lastbyte As Long
-        Dim tempstring As String
         Dim charval As String
 
         If Me.txtAddress.Text = "" Then
@@ -295,15 +294,14 @@ Partial Public Class dMESH
 
         ' The first 16 characters of the dropdown entry must be hex digits forming the 64-bit
         ' address.
-        randomaddress = Mid(txtAddress.Text, 1, 16)
-        SelRadio = randomaddress 'makes the selected radio available to the rest of the code
+        destaddress = Mid(txtAddress.Text, 1, 16)
+        SelRadio = destaddress 'makes the selected radio available to the rest of the code
 
         ' Data starts at index 17 and the checksum follows it, so a command longer than 33
         ' characters runs past index 50.
         ReDim sendbytes(50) 'this is the array that we send the bytes from
 
-        tempstring = acommand
-        newlen = Len(tempstring)
+        newlen = Len(acommand)
 
         ' SelRadio is already replaced before this check, so picking a coordinator entry still
         ' changes it.
@@ -318,15 +316,15 @@ Partial Public Class dMESH
         sendbytes(3) = &H10 ' FrameType 10 TX
         sendbytes(4) = &H1 ' always 1
         strfull = ChrW(&H10) & ChrW(&H1)
-        strcheck = Val(&H10) + Val(&H1)
+        sum = &H10 + &H1
 
         j = 5 'start after the header
         For i = 1 To 16 Step 2
             ' A non-hex character in the address makes CByte throw. This method has no handler.
-            sendbytes(j) = CByte("&H" & Mid(randomaddress, i, 2))
+            sendbytes(j) = CByte("&H" & Mid(destaddress, i, 2))
             j = j + 1
-            strfull = strfull & Chr(CInt("&H" & Mid(randomaddress, i, 2)))
-            strcheck = CDbl(strcheck) + Val("&H" & Mid(randomaddress, i, 2))
+            strfull = strfull & Chr(CInt("&H" & Mid(destaddress, i, 2)))
+            sum = sum + Val("&H" & Mid(destaddress, i, 2))
         Next
 
         'add FF FE
@@ -334,7 +332,7 @@ Partial Public Class dMESH
         sendbytes(14) = &HFE
         'now add your data to the front of the sendchar
         strfull = strfull & Chr(&HFF) & Chr(&HFE)
-        strcheck = CDbl(strcheck) + Val(&HFF) + Val(&HFE)
+        sum = sum + &HFF + &HFE
 
 
         'then find out the length of the data in the acommand
@@ -353,18 +351,18 @@ Partial Public Class dMESH
         For i = 1 To newlen - 14 'advance through the characters in the AT command
 
             'convert character to its ASCII value, then to its hex value
-            charval = Hex(Asc(Mid(tempstring, i, 1)))
+            charval = Hex(Asc(Mid(acommand, i, 1)))
             'add it to the string
             j = j + 1
             sendbytes(j) = CByte("&H" & charval)
             'add it to the send variable
             strfull = strfull & Chr(CInt("&H" & charval))
             'add its value to the checksum
-            strcheck = CDbl(strcheck) + Val("&H" & charval)
+            sum = sum + Val("&H" & charval)
 
         Next i
         'add that to checksum
-        checksum = Hex(Val(&HFF) - Val(strcheck))
+        checksum = Hex(&HFF - sum)
         ' Hex of a negative difference gives a long two's-complement string. Keeping only the last
         ' two digits takes the sum modulo 256: a sum of 1A3 gives 5C.
         checksum = checksum.PadLeft(2, "0"c)
@@ -513,7 +511,7 @@ Partial Public Class dMESH
         Dim sendchars As String
         Dim strhigh As String
         Dim strlow As String
-        Dim strcheck As String
+        Dim sum As Integer
         Dim strfull As String
         Dim newlen As Integer
         Dim checksum As String
@@ -558,7 +556,7 @@ Partial Public Class dMESH
         sendbytes(3) = &H8 ' FrameType 08 TX
         sendbytes(4) = &H1 ' always 1
         strfull = ChrW(&H8) & ChrW(&H1)
-        strcheck = Val(&H8) + Val(&H1)
+        sum = &H8 + &H1
 
         'now get the accurate length as these are non HEX values
         If useAscii = True Then
@@ -581,7 +579,7 @@ Partial Public Class dMESH
         sendbytes(6) = CByte("&H" & strlow)
 
         strfull = strfull & Chr(CInt("&H" & strhigh)) & Chr(CInt("&H" & strlow))
-        strcheck = CDbl(strcheck) + Val("&H" & strhigh) + Val("&H" & strlow)
+        sum = sum + Val("&H" & strhigh) + Val("&H" & strlow)
 
         'set a counter for the byte position
         j = 6
@@ -597,7 +595,7 @@ Partial Public Class dMESH
                 'add it to the send variable
                 strfull = strfull & Chr(CInt("&H" & charval))
                 'add its value to the checksum
-                strcheck = CDbl(strcheck) + Val("&H" & charval)
+                sum = sum + Val("&H" & charval)
 
                 j = j + 1
                 sendbytes(j) = CByte("&H" & charval)
@@ -611,7 +609,7 @@ Partial Public Class dMESH
 
                 'now just send the character
                 strfull = strfull & Chr(CInt("&H" & newstring))
-                strcheck = CDbl(strcheck) + Val("&H" & newstring)
+                sum = sum + Val("&H" & newstring)
 
                 j = j + 1
                 sendbytes(j) = CByte("&H" & newstring)
@@ -622,7 +620,7 @@ Partial Public Class dMESH
 
         'build the string
         'determine checksum
-        checksum = Hex(Val(&HFF) - Val(strcheck))
+        checksum = Hex(&HFF - sum)
         checksum = checksum.PadLeft(2, "0"c)
 
         strlow = checksum.Substring(checksum.Length() - 2)

@@ -247,10 +247,10 @@ Partial Public Class dMESH
     ''' </summary>
     Private Sub ReadFrames(ByVal bytes() As Byte)
         Dim h As String
-        Dim packetlen As Single
-        Dim l As Integer
-        Dim u As String
-        Dim p As String
+        Dim packetlen As Integer
+        Dim headerpos As Integer
+        Dim lenhigh As Integer
+        Dim lenlow As Integer
         Dim dataout As String
         Dim i As Long
 
@@ -264,26 +264,25 @@ Partial Public Class dMESH
                 'packet found when strIncoming = xx7Eyyyy... etc.
 
                 'get the pointer of the header (7E) in strIncoming, at the start of a byte
-                l = InStr(strIncoming, "7E")
-                Do While l > 0 AndAlso l Mod 2 = 0
-                    l = InStr(l + 1, strIncoming, "7E")
+                headerpos = InStr(strIncoming, "7E")
+                Do While headerpos > 0 AndAlso headerpos Mod 2 = 0
+                    headerpos = InStr(headerpos + 1, strIncoming, "7E")
                 Loop
 
                 'make sure there are enough bytes to read the packet length from strIncoming
-                If l > 0 AndAlso Len(strIncoming) - l > 4 Then
+                If headerpos > 0 AndAlso Len(strIncoming) - headerpos > 4 Then
                     'get 2 byte packet length (next 4 hex characters after the header "7E")
-                    u = Convert.ToInt32(Mid(strIncoming, l + 2, 2), 16)
-                    p = Convert.ToInt32(Mid(strIncoming, l + 4, 2), 16)
-                    packetlen = ((u * 256) + p + 4) * 2 'number of hex characters (data + 4 framing bytes)
+                    lenhigh = Convert.ToInt32(Mid(strIncoming, headerpos + 2, 2), 16)
+                    lenlow = Convert.ToInt32(Mid(strIncoming, headerpos + 4, 2), 16)
+                    packetlen = ((lenhigh * 256) + lenlow + 4) * 2 'number of hex characters (data + 4 framing bytes)
 
                     'make sure the full packet is present in strIncoming
-                    If packetlen <= Len(strIncoming) - l + 2 Then
-                        dataout = ""
-                        dataout = Mid(strIncoming, l, packetlen) ' read the message from the header on
+                    If packetlen <= Len(strIncoming) - headerpos + 2 Then
+                        dataout = Mid(strIncoming, headerpos, packetlen) ' read the message from the header on
                         ' packetlen should be the length of the complete packet
                         datatimer.Enabled = False
-                        strIncoming = Mid(strIncoming, CInt(packetlen + l))
-                        ParseIncoming(dataout, CInt(packetlen)) 'send the ascii data message to ParseIncoming()
+                        strIncoming = Mid(strIncoming, packetlen + headerpos)
+                        ParseIncoming(dataout, packetlen) 'send the ascii data message to ParseIncoming()
                     End If
                 End If
 
@@ -486,48 +485,48 @@ Partial Public Class dMESH
     End Sub
 
 
-    Private Sub BroadcastCommand(ByVal smode As String, ByVal mycommand As String, Optional ByVal bcastaddr As String = "000000000000FFFF")
-        Dim mystring, total, byte1, byte2, thebytes, csum, mymode As String
-        Dim strlen, pointer As Integer
-        strlen = Len(smode)
+    Private Sub BroadcastCommand(ByVal hexvalue As String, ByVal mycommand As String, Optional ByVal bcastaddr As String = "000000000000FFFF")
+        Dim mystring, frame, byte1, byte2, thebytes, csum, paddedvalue As String
+        Dim strlen, framelen, sum As Integer
+        strlen = Len(hexvalue)
         If strlen Mod 2 = 0 Then
-            mymode = smode
+            paddedvalue = hexvalue
         Else
-            mymode = smode.PadLeft(strlen + 1, "0")
+            paddedvalue = hexvalue.PadLeft(strlen + 1, "0")
             strlen = strlen + 1
         End If
         mystring = Chr(&H17) & Chr(&H1)
-        total = Val(23) + Val(1) 'initializes checksum sum
+        sum = &H17 + &H1 'initializes checksum sum
         Dim i As Integer
         For i = 1 To 16 Step 2
             mystring = mystring & Chr(CInt("&H" & Mid(bcastaddr, i, 2)))
-            total = total + Val("&H" & Mid(bcastaddr, i, 2))
+            sum = sum + Val("&H" & Mid(bcastaddr, i, 2))
         Next
         mystring = mystring & Chr(255) & Chr(254)
-        total = total + Val(255) + Val(254)
+        sum = sum + 255 + 254
 
         mystring = mystring & Chr(&H2)
-        total = total + Val(2)
-        pointer = 15 + strlen / 2 'frame length: fixed part plus the mode bytes
+        sum = sum + 2
+        framelen = 15 + strlen / 2 'frame length: fixed part plus the value bytes
         byte1 = Hex(Asc(Mid(mycommand, 1, 1)))
         byte2 = Hex(Asc(Mid(mycommand, 2, 1)))
         mystring = mystring & Chr(CInt("&H" & byte1)) & Chr(CInt("&H" & byte2))
-        total = total + Val("&H" & byte1) + Val("&H" & byte2)
+        sum = sum + Val("&H" & byte1) + Val("&H" & byte2)
         For i = 1 To strlen Step 2
-            thebytes = Mid(mymode, i, 2)
+            thebytes = Mid(paddedvalue, i, 2)
             mystring = mystring & Chr(CInt("&H" & thebytes))
-            total = total + Val("&H" & thebytes)
+            sum = sum + Val("&H" & thebytes)
         Next
-        csum = Hex(Val(255) - Val(total))
+        csum = Hex(255 - sum)
         csum = csum.PadLeft(2, "0")
         csum = csum.Substring(csum.Length - 2)
-        total = Chr(&H7E) & Chr(&H0) & Chr(pointer) & mystring & Chr(CInt("&H" & csum))
+        frame = Chr(&H7E) & Chr(&H0) & Chr(framelen) & mystring & Chr(CInt("&H" & csum))
         If chkUseSerial.Checked Then
-            SendBuffer = total
+            SendBuffer = frame
             SendFirst = 1
-            SendNext = Len(total)
+            SendNext = Len(frame)
         Else
-            objTcp.SendBytes(total)
+            objTcp.SendBytes(frame)
         End If
     End Sub
 
@@ -545,30 +544,30 @@ Partial Public Class dMESH
                 Message.Text = "Error: No TCP Connection"
                 Exit Sub
             End If
-            Dim sendbuffer(19) As Byte
+            Dim frame(19) As Byte
             Dim m As Integer
-            sendbuffer(0) = &H7E
-            sendbuffer(1) = &H0
-            sendbuffer(2) = &H10
-            sendbuffer(3) = &H10
-            sendbuffer(4) = &H1
-            sendbuffer(5) = &H0
-            sendbuffer(6) = &H0
-            sendbuffer(7) = &H0
-            sendbuffer(8) = &H0
-            sendbuffer(9) = &H0
-            sendbuffer(10) = &H0
-            sendbuffer(11) = &HFF
-            sendbuffer(12) = &HFF
-            sendbuffer(13) = &HFF
-            sendbuffer(14) = &HFE
-            sendbuffer(15) = &H0
-            sendbuffer(16) = &H0
-            sendbuffer(17) = &H3A
-            sendbuffer(18) = &H5A
-            sendbuffer(19) = &H5F
+            frame(0) = &H7E
+            frame(1) = &H0
+            frame(2) = &H10
+            frame(3) = &H10
+            frame(4) = &H1
+            frame(5) = &H0
+            frame(6) = &H0
+            frame(7) = &H0
+            frame(8) = &H0
+            frame(9) = &H0
+            frame(10) = &H0
+            frame(11) = &HFF
+            frame(12) = &HFF
+            frame(13) = &HFF
+            frame(14) = &HFE
+            frame(15) = &H0
+            frame(16) = &H0
+            frame(17) = &H3A
+            frame(18) = &H5A
+            frame(19) = &H5F
             For m = 0 To 19
-                objTcp.SendByte(sendbuffer(m))
+                objTcp.SendByte(frame(m))
             Next
         Else
             Dim outstring As String
