@@ -26,7 +26,7 @@ Partial Public Class dMESH
     Dim DataDL As Boolean
     Dim mysel As String
 
-    Dim n As Integer   'number of extracted readings
+    Dim numsaved As Integer   'number of extracted readings
     Dim intReadingPos As Integer 'position in the CRLF array
     Dim intNumCRLF As Integer 'tracks the count of CRLFs
     Dim posCRLF As Integer 'tracks the character count while searching for CRLF
@@ -56,8 +56,6 @@ Partial Public Class dMESH
         Dim mystring As String
         Dim myvalue As String
         Dim myread As Single
-        ' This local n hides the field of the same name, so the parsing loop below leaves the
-        ' field untouched.
         Dim n As Integer
 
         Dim objBDD As OleDbCommandBuilder
@@ -134,7 +132,7 @@ Partial Public Class dMESH
                     If Len(mydata) > 6 Then
                         'use first payload to recognize what to do with data
                         mystring = mydata
-                        Getslugdate(mystring)
+                        ShowLoggerClock(mystring)
                         mymode = ""
                         strPayloads = ""
                     End If
@@ -197,7 +195,7 @@ Partial Public Class dMESH
                                 'increment progress bar
                                 If ProgressBar1.Value < ProgressBar1.Maximum Then ProgressBar1.Value += 1
                                 If InStr(strReading(n), "X") = 0 Then 'skip payloads that contain an X
-                                    GetSlugDataFive(strReading(n)) 'read the file and write to table
+                                    SaveReading(strReading(n)) 'read the file and write to table
                                 End If
                             Next 'n
                             Me.Message.AppendText("d-LOGGER DOWNLOAD COMPLETE" & vbNewLine & vbNewLine)
@@ -1114,18 +1112,18 @@ Partial Public Class dMESH
     ''' Appends one reading, "yyMMdd HHmmss value ...", to the logger's data file as date, time and
     ''' values joined by the chosen delimiter.
     ''' </summary>
-    Private Sub GetSlugDataFive(ByVal reading As String)
+    Private Sub SaveReading(ByVal reading As String)
         Dim fields() As String = Trim(reading).Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
         Dim stamp As Date
         If fields.Length < 2 OrElse Not Date.TryParseExact(fields(0) & fields(1), "yyMMddHHmmss", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, stamp) Then Exit Sub
         fields(0) = stamp.ToString(ChosenDateFormat(), Globalization.CultureInfo.InvariantCulture)
         fields(1) = stamp.ToString("HH:mm:ss")
         File.AppendAllText(UserFilePath & "\" & LoggerID & ".txt", String.Join(If(TabToolStripMenuItem.Checked, vbTab, ","), fields) & vbCrLf)
-        n = n + 1
+        numsaved = numsaved + 1
     End Sub
 
     ' Shows the logger's clock, "yyMMdd HHmmss", in the chosen date format.
-    Private Sub Getslugdate(ByVal clock As String)
+    Private Sub ShowLoggerClock(ByVal clock As String)
         Dim stamp As Date = Date.ParseExact(Trim(clock), "yyMMdd HHmmss", Globalization.CultureInfo.InvariantCulture)
         DisplayLine(vbNewLine & "d-LOGGER date/time: " & stamp.ToString(ChosenDateFormat() & " HH:mm:ss", Globalization.CultureInfo.InvariantCulture))
     End Sub
@@ -1189,11 +1187,11 @@ Partial Public Class dMESH
     Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
         If OpenFileDialog2.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
         If LoggerID = "" Then LoggerID = Path.GetFileNameWithoutExtension(OpenFileDialog2.FileName)
-        n = 0
+        numsaved = 0
         For Each line As String In File.ReadAllLines(OpenFileDialog2.FileName)
-            GetSlugDataFive(line)
+            SaveReading(line)
         Next
-        DisplayLine(vbNewLine & n & " readings imported to " & UserFilePath & "\" & LoggerID & ".txt")
+        DisplayLine(vbNewLine & numsaved & " readings imported to " & UserFilePath & "\" & LoggerID & ".txt")
     End Sub
 
     Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click

@@ -355,7 +355,7 @@ Partial Public Class dMESH
     End Sub
 
     Private Sub cmdSubmitSleep_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSubmitSleep.Click
-        Dim Radio As Single, RadioSan As Single
+        Dim SleepTime As Single, WakeTime As Single
         Dim SPtime As Single, STtime As Single
         Dim strSP As String, strST As String
         If Not chkUseSerial.Checked Then
@@ -377,70 +377,70 @@ Partial Public Class dMESH
         Message.AppendText(vbCrLf & "SETTING NEW CYCLIC SLEEP TIME...")
         Select Case dlgSleepPeriod.cboSleep.Text
             Case "1 min"
-                Radio = 60
+                SleepTime = 60
             Case "90 sec"
-                Radio = 90
+                SleepTime = 90
             Case "2 min"
-                Radio = 120
+                SleepTime = 120
             Case "3 min"
-                Radio = 180
+                SleepTime = 180
             Case "4 min"
-                Radio = 240
+                SleepTime = 240
             Case "5 min"
-                Radio = 300
+                SleepTime = 300
             Case "10 min"
-                Radio = 600
+                SleepTime = 600
             Case "15 min"
-                Radio = 900
+                SleepTime = 900
             Case "20 min"
-                Radio = 1200
+                SleepTime = 1200
             Case "30 min"
-                Radio = 1800
+                SleepTime = 1800
             Case "1 hour"
-                Radio = 3600
+                SleepTime = 3600
             Case "2 hours"
-                Radio = 7200
+                SleepTime = 7200
             Case "4 hours"
-                Radio = 14400
+                SleepTime = 14400
             Case Else
                 Message.AppendText(vbCrLf & "There was an error trying to change sleep period. Please try again")
                 Exit Sub
         End Select
         Select Case dlgSleepPeriod.cboWake.Text
             Case "2 sec"
-                RadioSan = 2
+                WakeTime = 2
             Case "3 sec"
-                RadioSan = 3
+                WakeTime = 3
             Case "4 sec"
-                RadioSan = 4
+                WakeTime = 4
             Case "5 sec"
-                RadioSan = 5
+                WakeTime = 5
             Case "6 sec"
-                RadioSan = 6
+                WakeTime = 6
             Case "7 sec"
-                RadioSan = 7
+                WakeTime = 7
             Case "8 sec"
-                RadioSan = 8
+                WakeTime = 8
             Case "9 sec"
-                RadioSan = 9
+                WakeTime = 9
             Case "10 sec"
-                RadioSan = 10
+                WakeTime = 10
             Case "15 sec"
-                RadioSan = 15
+                WakeTime = 15
             Case "20 sec"
-                RadioSan = 20
+                WakeTime = 20
             Case "1 min"
-                RadioSan = 60
+                WakeTime = 60
             Case "2 min"
-                RadioSan = 120
+                WakeTime = 120
             Case "3 min"
-                RadioSan = 180
+                WakeTime = 180
             Case "4 min"
-                RadioSan = 240
+                WakeTime = 240
         End Select
 
 
-        SPtime = Radio - RadioSan
+        SPtime = SleepTime - WakeTime
         If SPtime <= 0 Then
             MsgBox("Wake Time cannot be greater than Sleep time")
             Exit Sub
@@ -448,7 +448,7 @@ Partial Public Class dMESH
         SPtime = SPtime * 100
         strSP = Hex(SPtime)
 
-        STtime = RadioSan * 1000
+        STtime = WakeTime * 1000
 
         strST = Hex(STtime)
 
