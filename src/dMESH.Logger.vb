@@ -60,7 +60,6 @@ Partial Public Class dMESH
 
         Dim objBDD As OleDbCommandBuilder
         Dim RowFindLogger As DataRow
-        Dim inRowLogger As Integer
 
         Select Case mymode
             Case "W"
@@ -110,9 +109,8 @@ Partial Public Class dMESH
                             ' Rows.Find looks up the table's primary key, so an address not in the
                             ' table stores nothing. This changes only the in-memory row.
                             If Not RowFindLogger Is Nothing Then
-                                inRowLogger = ds.Tables("radios").Rows.IndexOf(RowFindLogger)
                                 'insert data if it has been captured this will update stored Battery
-                                ds.Tables("radios").Rows(inRowLogger).Item("Battery") = myread
+                                RowFindLogger.Item("Battery") = myread
                             End If
 
                         End If
@@ -824,7 +822,6 @@ Partial Public Class dMESH
         Dim objBDD As OleDbCommandBuilder
         Dim RowFindLogger As DataRow
         Dim RowNew As DataRow
-        Dim inRowLogger As Integer
         Dim i As Integer
 
         objBDD = New OleDb.OleDbCommandBuilder(da)
@@ -840,13 +837,12 @@ Partial Public Class dMESH
         RowFindLogger = ds.Tables("radios").Rows.Find(newaddress)
         If Not RowFindLogger Is Nothing Then
             'update radio details
-            inRowLogger = ds.Tables("radios").Rows.IndexOf(RowFindLogger)
             ' For an existing radio, Type and Address are left as they were.
-            ds.Tables("radios").Rows(inRowLogger).Item("Identifier") = newNI
-            ds.Tables("radios").Rows(inRowLogger).Item("LastDiscover") = Now
-            ds.Tables("radios").Rows(inRowLogger).Item("Status") = "Active"
+            RowFindLogger.Item("Identifier") = newNI
+            RowFindLogger.Item("LastDiscover") = Now
+            RowFindLogger.Item("Status") = "Active"
             ' FFFE matches the FF FE bytes placed in every frame by SendCommand.
-            ds.Tables("radios").Rows(inRowLogger).Item("ShortAddress") = "FFFE"
+            RowFindLogger.Item("ShortAddress") = "FFFE"
         Else
             'create a new row on the dataset, populate it with the data from the radio
             RowNew = ds.Tables("radios").NewRow
@@ -877,7 +873,6 @@ Partial Public Class dMESH
         'used to update the RSSI on the radioTo DB
         Dim objBDD As OleDbCommandBuilder
         Dim RowFindLogger As DataRow
-        Dim inRowLogger As Integer
 
         objBDD = New OleDb.OleDbCommandBuilder(da)
 
@@ -891,12 +886,11 @@ Partial Public Class dMESH
         RowFindLogger = ds.Tables("radios").Rows.Find(newaddress)
         If Not RowFindLogger Is Nothing Then
             'update radio details
-            inRowLogger = ds.Tables("radios").Rows.IndexOf(RowFindLogger)
             'update the RSSI to the new value
-            ds.Tables("radios").Rows(inRowLogger).Item("Type") = newRtype
+            RowFindLogger.Item("Type") = newRtype
             ' The RSSI value is stored in the Type column, overwriting the radio type saved by
             ' AddRadioToDB.
-            DisplayString(vbNewLine & "RSSI BROADCAST: " & newaddress & ", " & ds.Tables("radios").Rows(inRowLogger).Item("Identifier") & ", RSSI: " & newRtype)
+            DisplayString(vbNewLine & "RSSI BROADCAST: " & newaddress & ", " & RowFindLogger.Item("Identifier") & ", RSSI: " & newRtype)
 
             LoadMapTree()
         Else

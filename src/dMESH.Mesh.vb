@@ -200,7 +200,7 @@ Partial Public Class dMESH
             If count < 0 Then ShowError(count)
         End If
         Dim inbytes(1023) As Byte
-        count = SioGets(ComPort, inbytes, 1024)
+        count = SioGets(ComPort, inbytes, inbytes.Length)
         If count > 0 Then
             ReDim Preserve inbytes(count - 1)
             ReadFrames(inbytes)
