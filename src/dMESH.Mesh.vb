@@ -254,39 +254,39 @@ Partial Public Class dMESH
         Dim dataout As String
         Dim i As Long
 
-            For i = 0 To UBound(bytes)
-                h = Hex(bytes(i))
-                h = h.PadLeft(2, "0")
+        For i = 0 To UBound(bytes)
+            h = Hex(bytes(i))
+            h = h.PadLeft(2, "0")
 
-                'add hex data to strIncoming
-                strIncoming = strIncoming & h
+            'add hex data to strIncoming
+            strIncoming = strIncoming & h
 
-                'packet found when strIncoming = xx7Eyyyy... etc.
+            'packet found when strIncoming = xx7Eyyyy... etc.
 
-                'get the pointer of the header (7E) in strIncoming, at the start of a byte
-                headerpos = InStr(strIncoming, "7E")
-                Do While headerpos > 0 AndAlso headerpos Mod 2 = 0
-                    headerpos = InStr(headerpos + 1, strIncoming, "7E")
-                Loop
+            'get the pointer of the header (7E) in strIncoming, at the start of a byte
+            headerpos = InStr(strIncoming, "7E")
+            Do While headerpos > 0 AndAlso headerpos Mod 2 = 0
+                headerpos = InStr(headerpos + 1, strIncoming, "7E")
+            Loop
 
-                'make sure there are enough bytes to read the packet length from strIncoming
-                If headerpos > 0 AndAlso Len(strIncoming) - headerpos > 4 Then
-                    'get 2 byte packet length (next 4 hex characters after the header "7E")
-                    lenhigh = Convert.ToInt32(Mid(strIncoming, headerpos + 2, 2), 16)
-                    lenlow = Convert.ToInt32(Mid(strIncoming, headerpos + 4, 2), 16)
-                    packetlen = ((lenhigh * 256) + lenlow + 4) * 2 'number of hex characters (data + 4 framing bytes)
+            'make sure there are enough bytes to read the packet length from strIncoming
+            If headerpos > 0 AndAlso Len(strIncoming) - headerpos > 4 Then
+                'get 2 byte packet length (next 4 hex characters after the header "7E")
+                lenhigh = Convert.ToInt32(Mid(strIncoming, headerpos + 2, 2), 16)
+                lenlow = Convert.ToInt32(Mid(strIncoming, headerpos + 4, 2), 16)
+                packetlen = ((lenhigh * 256) + lenlow + 4) * 2 'number of hex characters (data + 4 framing bytes)
 
-                    'make sure the full packet is present in strIncoming
-                    If packetlen <= Len(strIncoming) - headerpos + 2 Then
-                        dataout = Mid(strIncoming, headerpos, packetlen) ' read the message from the header on
-                        ' packetlen should be the length of the complete packet
-                        datatimer.Enabled = False
-                        strIncoming = Mid(strIncoming, packetlen + headerpos)
-                        ParseIncoming(dataout, packetlen) 'send the ascii data message to ParseIncoming()
-                    End If
+                'make sure the full packet is present in strIncoming
+                If packetlen <= Len(strIncoming) - headerpos + 2 Then
+                    dataout = Mid(strIncoming, headerpos, packetlen) ' read the message from the header on
+                    ' packetlen should be the length of the complete packet
+                    datatimer.Enabled = False
+                    strIncoming = Mid(strIncoming, packetlen + headerpos)
+                    ParseIncoming(dataout, packetlen) 'send the ascii data message to ParseIncoming()
                 End If
+            End If
 
-            Next
+        Next
 
     End Sub
 
