@@ -731,9 +731,6 @@ Partial Public Class dMESH
         Dim radioaddr As String
         Dim controlid As String
 
-        Dim strlow As String
-        Dim strhigh As String
-
         If chkUseSerial.Checked Then
         Else
             If objTcp.ConnectionState <> 3 Then
@@ -782,9 +779,6 @@ Partial Public Class dMESH
         End If
         'wipe the control value
         Me.txtNodetext.Text = ""
-        'send corresponding ascii character then /r
-        strhigh = Hex(Asc(Mid(mystring, 1, 1)))
-        strlow = Hex(Asc(Mid(mystring, 2, 1)))
 
         If InStr(radioaddr, "COORD") Then
             SendATcommand(Mid(mystring, 1, 1) & Mid(mystring, 2, 1))
